@@ -1,0 +1,6 @@
+Imports ClosedXML.Excel
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+End Class
