@@ -300,13 +300,13 @@ Module mdlAnalysis
                 ' Load stress minus geostatic stress, later negated. The stress used is therefore
                 ' geostatic plus the sign-flipped load stress, matching the sign flip in the
                 ' results grid.
-                norm1 = objLESA.get_Zstress(i, i) - SigmaZ1(i)
+                norm1 = objLESA.Zstress(i, i) - SigmaZ1(i)
 
                 ' The horizontal geostatic stress is the vertical one times nomodulus of that
                 ' layer, used for both X and Y.
-                norm2 = objLESA.get_Xstress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
+                norm2 = objLESA.Xstress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
 
-                norm3 = objLESA.get_Ystress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
+                norm3 = objLESA.Ystress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
 
                 SigmaZg(iterationNumber, ZeroMoosId(i)) = SigmaZ1(i)
                 SigmaXg(iterationNumber, ZeroMoosId(i)) = SigmaZ1(i) * nomodulus(ZeroMoosId(i))
@@ -321,16 +321,16 @@ Module mdlAnalysis
                 ' With all three shears zero the normal stresses are already principal, and K1 can
                 ' be 0 there, which would divide by zero inside Acos. So the cubic is solved only
                 ' when some shear is non-zero.
-                If objLESA.get_XYstress(i, i) = 0 And objLESA.get_XZstress(i, i) = 0 And objLESA.get_YZstress(i, i) = 0 Then
+                If objLESA.XYstress(i, i) = 0 And objLESA.XZstress(i, i) = 0 And objLESA.YZstress(i, i) = 0 Then
 
                 Else
                     If frmMain.chbPriStress.Checked = True Then
                         sz = -norm1
                         sx = -norm2
                         sy = -norm3
-                        txy = -objLESA.get_XYstress(i, i)
-                        txz = -objLESA.get_XZstress(i, i)
-                        tyz = -objLESA.get_YZstress(i, i)
+                        txy = -objLESA.XYstress(i, i)
+                        txz = -objLESA.XZstress(i, i)
+                        tyz = -objLESA.YZstress(i, i)
 
                         C1 = sx + sy + sz
                         C2 = sx * sy + sy * sz + sx * sz - txy ^ 2 - txz ^ 2 - tyz ^ 2
@@ -640,69 +640,69 @@ roh:
 
                 frmMain.dgvResults.Rows(count).Cells(3).Value = Format(objLESA.Z(j), "0.00")
 
-                frmMain.dgvResults.Rows(count).Cells(4).Value = Format(-objLESA.get_Xstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(4).Value = Format(-objLESA.Xstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(5).Value = Format(-objLESA.get_Ystress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(5).Value = Format(-objLESA.Ystress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(6).Value = Format(-objLESA.get_Zstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(6).Value = Format(-objLESA.Zstress(i, j), "0.000")
 
                 ' Strains are scaled by 10^6 to microstrain. Stresses and strains are negated, but
                 ' deflections are shown as returned.
-                frmMain.dgvResults.Rows(count).Cells(7).Value = Format(-objLESA.get_Xstrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(7).Value = Format(-objLESA.Xstrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(8).Value = Format(-objLESA.get_Ystrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(8).Value = Format(-objLESA.Ystrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(9).Value = Format(-objLESA.get_Zstrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(9).Value = Format(-objLESA.Zstrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(10).Value = Format(-objLESA.get_XYstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(10).Value = Format(-objLESA.XYstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(11).Value = Format(-objLESA.get_XZstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(11).Value = Format(-objLESA.XZstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(12).Value = Format(-objLESA.get_YZstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(12).Value = Format(-objLESA.YZstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(13).Value = Format(-objLESA.get_XYStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(13).Value = Format(-objLESA.XYStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(14).Value = Format(-objLESA.get_XZStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(14).Value = Format(-objLESA.XZStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(15).Value = Format(-objLESA.get_YZStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(15).Value = Format(-objLESA.YZStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(16).Value = Format(objLESA.get_XDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(16).Value = Format(objLESA.XDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(17).Value = Format(objLESA.get_YDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(17).Value = Format(objLESA.YDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(18).Value = Format(objLESA.get_ZDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(18).Value = Format(objLESA.ZDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(19).Value = Format(-objLESA.get_Prin1Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(19).Value = Format(-objLESA.Prin1Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(20).Value = Format(-objLESA.get_Prin2Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(20).Value = Format(-objLESA.Prin2Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(21).Value = Format(-objLESA.get_Prin3Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(21).Value = Format(-objLESA.Prin3Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(22).Value = Format(-objLESA.get_Prin1Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(22).Value = Format(-objLESA.Prin1Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(23).Value = Format(-objLESA.get_Prin2Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(23).Value = Format(-objLESA.Prin2Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(24).Value = Format(-objLESA.get_Prin3Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(24).Value = Format(-objLESA.Prin3Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(25).Value = Format(-objLESA.get_Prin1SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(25).Value = Format(-objLESA.Prin1SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(26).Value = Format(-objLESA.get_Prin2SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(26).Value = Format(-objLESA.Prin2SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(27).Value = Format(-objLESA.get_Prin3SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(27).Value = Format(-objLESA.Prin3SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(28).Value = Format(-objLESA.get_Prin1SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(28).Value = Format(-objLESA.Prin1SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(29).Value = Format(-objLESA.get_Prin2SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(29).Value = Format(-objLESA.Prin2SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(30).Value = Format(-objLESA.get_Prin3SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(30).Value = Format(-objLESA.Prin3SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(31).Value = Format(-objLESA.get_MaxshearStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(31).Value = Format(-objLESA.MaxshearStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(32).Value = Format(-objLESA.get_NormalOctaStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(32).Value = Format(-objLESA.NormalOctaStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(33).Value = Format(-objLESA.get_ShearOctaStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(33).Value = Format(-objLESA.ShearOctaStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(34).Value = Format(-objLESA.get_HPTS(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(34).Value = Format(-objLESA.HPTS(i, j) * 1000000, "0.000")
 
                 count += 1
 
@@ -892,67 +892,67 @@ roh:
 
                 frmMain.dgvResults.Rows(count).Cells(3).Value = Format(objLESA.Z(j), "0.00")
 
-                frmMain.dgvResults.Rows(count).Cells(4).Value = Format(-objLESA.get_Xstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(4).Value = Format(-objLESA.Xstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(5).Value = Format(-objLESA.get_Ystress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(5).Value = Format(-objLESA.Ystress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(6).Value = Format(-objLESA.get_Zstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(6).Value = Format(-objLESA.Zstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(7).Value = Format(-objLESA.get_Xstrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(7).Value = Format(-objLESA.Xstrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(8).Value = Format(-objLESA.get_Ystrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(8).Value = Format(-objLESA.Ystrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(9).Value = Format(-objLESA.get_Zstrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(9).Value = Format(-objLESA.Zstrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(10).Value = Format(-objLESA.get_XYstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(10).Value = Format(-objLESA.XYstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(11).Value = Format(-objLESA.get_XZstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(11).Value = Format(-objLESA.XZstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(12).Value = Format(-objLESA.get_YZstress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(12).Value = Format(-objLESA.YZstress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(13).Value = Format(-objLESA.get_XYStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(13).Value = Format(-objLESA.XYStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(14).Value = Format(-objLESA.get_XZStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(14).Value = Format(-objLESA.XZStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(15).Value = Format(-objLESA.get_YZStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(15).Value = Format(-objLESA.YZStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(16).Value = Format(objLESA.get_XDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(16).Value = Format(objLESA.XDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(17).Value = Format(objLESA.get_YDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(17).Value = Format(objLESA.YDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(18).Value = Format(objLESA.get_ZDefl(i, j), "0.00000")
+                frmMain.dgvResults.Rows(count).Cells(18).Value = Format(objLESA.ZDefl(i, j), "0.00000")
 
-                frmMain.dgvResults.Rows(count).Cells(19).Value = Format(-objLESA.get_Prin1Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(19).Value = Format(-objLESA.Prin1Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(20).Value = Format(-objLESA.get_Prin2Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(20).Value = Format(-objLESA.Prin2Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(21).Value = Format(-objLESA.get_Prin3Stress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(21).Value = Format(-objLESA.Prin3Stress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(22).Value = Format(-objLESA.get_Prin1Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(22).Value = Format(-objLESA.Prin1Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(23).Value = Format(-objLESA.get_Prin2Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(23).Value = Format(-objLESA.Prin2Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(24).Value = Format(-objLESA.get_Prin3Strain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(24).Value = Format(-objLESA.Prin3Strain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(25).Value = Format(-objLESA.get_Prin1SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(25).Value = Format(-objLESA.Prin1SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(26).Value = Format(-objLESA.get_Prin2SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(26).Value = Format(-objLESA.Prin2SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(27).Value = Format(-objLESA.get_Prin3SStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(27).Value = Format(-objLESA.Prin3SStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(28).Value = Format(-objLESA.get_Prin1SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(28).Value = Format(-objLESA.Prin1SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(29).Value = Format(-objLESA.get_Prin2SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(29).Value = Format(-objLESA.Prin2SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(30).Value = Format(-objLESA.get_Prin3SStrain(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(30).Value = Format(-objLESA.Prin3SStrain(i, j) * 1000000, "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(31).Value = Format(-objLESA.get_MaxshearStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(31).Value = Format(-objLESA.MaxshearStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(32).Value = Format(-objLESA.get_NormalOctaStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(32).Value = Format(-objLESA.NormalOctaStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(33).Value = Format(-objLESA.get_ShearOctaStress(i, j), "0.000")
+                frmMain.dgvResults.Rows(count).Cells(33).Value = Format(-objLESA.ShearOctaStress(i, j), "0.000")
 
-                frmMain.dgvResults.Rows(count).Cells(34).Value = Format(-objLESA.get_HPTS(i, j) * 1000000, "0.000")
+                frmMain.dgvResults.Rows(count).Cells(34).Value = Format(-objLESA.HPTS(i, j) * 1000000, "0.000")
 
                 count += 1
 
