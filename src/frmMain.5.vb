@@ -127,10 +127,10 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' This tests the current cell, not e.ColumnIndex. Only a change made while the
-        ' distress-type column is current refills k1 to k3. Any earlier edits to those cells are
-        ' overwritten.
-        If dgvDModel.CurrentCell.ColumnIndex = 2 Then
+        ' Only a change of the distress type, made while that column is current, refills k1 to
+        ' k3. Any earlier edits to those cells are overwritten. The refill's own changes to k1 to
+        ' k3 do not come back here, even where the grid raises the event for an unchanged value.
+        If dgvDModel.CurrentCell.ColumnIndex = 2 And e.ColumnIndex = 2 Then
 
             ' Check for HMA Fatigue
             If (dgvDModel.CurrentRow.Cells(2).Value = "HMA Fatigue") Then

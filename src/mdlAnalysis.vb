@@ -498,7 +498,7 @@ Module mdlAnalysis
                 ' outright.
                 objLESA.E(ZeroMoosId(i)) = eleModulus(iterationNumber, ZeroMoosId(i)) + (objLESA.E(ZeroMoosId(i)) - eleModulus(iterationNumber, ZeroMoosId(i))) * System.Convert.ToDouble(frmMain.txtRF.Value)
 
-                frmMain.dgvLayers.Rows(i).Cells(1).Value = Format(CSng(objLESA.E(ZeroMoosId(i))), "0.0")
+                frmMain.dgvLayers.Rows(ZeroMoosId(i) - 1).Cells(1).Value = Format(CSng(objLESA.E(ZeroMoosId(i))), "0.0")
 
             Next
 

@@ -3,7 +3,7 @@
 # and ends with the line "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")/.."
-dotnet build tests/WindowsApplication1.Tests -nologo -v q || exit 1
+dotnet build tests/WindowsApplication1.Tests -nologo -v q -clp:ErrorsOnly || exit 1
 cd tests/WindowsApplication1.Tests/bin/Debug/net48
 run=(mono xunit.console.exe WindowsApplication1.Tests.dll -noshadow -parallel none)
 [ -n "${DISPLAY:-}" ] || run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")

@@ -8,6 +8,7 @@ Imports System.Reflection
 ''' </summary>
 Friend Module AppHost
     Private uiThread As Thread
+    Private ending As Thread
     Private mainForm As frmMain
     ''' <summary>The texts of the message boxes the program showed, in order.</summary>
     Friend ReadOnly Messages As New ConcurrentQueue(Of String)
@@ -54,14 +55,16 @@ Friend Module AppHost
     ''' <summary>Closes the main window, as a user would, and waits for the program to end.</summary>
     Friend Sub Shutdown()
         If uiThread Is Nothing Then Return
-        If uiThread.IsAlive Then
-            Try
-                mainForm.BeginInvoke(New Action(AddressOf mainForm.Close))
-            Catch ex As InvalidOperationException
-            End Try
-            uiThread.Join(30000)
+        If uiThread.IsAlive AndAlso mainForm.IsHandleCreated Then
+            mainForm.BeginInvoke(New Action(AddressOf mainForm.Close))
+        Else
+            ' The program closed its window itself (Application.Exit); under Mono a message box shown
+            ' after that takes the loop's quit message, so the thread's own timer ends the loop.
+            ending = uiThread
         End If
+        Dim ended As Boolean = uiThread.Join(30000)
         uiThread = Nothing
+        If Not ended Then Throw New TimeoutException("the program did not end")
         Dim dropped As Object = Nothing
         While Answers.TryDequeue(dropped) : End While
         Dim said As String = Nothing
@@ -95,7 +98,23 @@ Friend Module AppHost
     End Function
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
-        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        If Thread.CurrentThread Is ending Then
+            CType(sender, System.Windows.Forms.Timer).Stop()
+            ' Mono posts the quit message to the context's main window, gone by now: a window of
+            ' this thread takes its place.
+            Dim quitWindow As New Form()
+            Dim created As IntPtr = quitWindow.Handle
+            My.MyProject.Application.ApplicationContext.MainForm = quitWindow
+            My.MyProject.Application.ApplicationContext.ExitThread()
+            Return
+        End If
+        Dim forms As Form()
+        Try
+            forms = Application.OpenForms.Cast(Of Form)().ToArray()
+        Catch ex As InvalidOperationException
+            Return
+        End Try
+        For Each open As Form In forms
             Select Case open.GetType().Name
                 Case "MessageBoxForm"
                     If Not open.Visible Then Continue For
