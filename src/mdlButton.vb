@@ -971,8 +971,8 @@ Module mdlButton
             For i = 0 To frmMain.dgvDModel.Rows.Count - 1
                 ' Allowable N is converted to Integer, which rounds to the nearest whole number
                 ' with ties to even, so 2.5 becomes 2. A value above 2,147,483,647 overflows, the
-                ' Catch shows the message, and the report stops there. Damage is formatted with
-                ' two decimals, so 0.004 prints as 0.00.
+                ' Catch shows the message, and the report stops there. Damage, held as text in the
+                ' grid, is read as a number and formatted with two decimals, so 0.004 prints as 0.00.
                 PrintLine(1, frmMain.dgvDesignResults.Rows(i).Cells(0).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(1).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(2).Value,
@@ -981,7 +981,7 @@ Module mdlButton
                       frmMain.dgvDesignResults.Rows(i).Cells(5).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(6).Value,
                       CType(frmMain.dgvDesignResults.Rows(i).Cells(7).Value, Integer),
-                      Format(frmMain.dgvDesignResults.Rows(i).Cells(8).Value, "0.00"))
+                      Format(CDbl(frmMain.dgvDesignResults.Rows(i).Cells(8).Value), "0.00"))
             Next
             PrintLine(1, "--------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------")
             PrintLine(1, "")

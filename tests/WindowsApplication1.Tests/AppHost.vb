@@ -25,13 +25,18 @@ Friend Module AppHost
     End Property
 
     ''' <summary>
-    ''' Ends the running program, if any, writes Keyfile.dat (Nothing removes it) and starts the
-    ''' program afresh, returning once its main window has loaded.
+    ''' Ends the running program, if any, writes Keyfile.dat (Nothing removes it, keepKeyFile leaves
+    ''' it as it is) and starts the program afresh, returning once its main window has loaded.
     ''' </summary>
-    Friend Function Start(Optional keyFileText As String = """NOT-A-VALID-KEY""") As frmMain
+    Friend Function Start(Optional keyFileText As String = """NOT-A-VALID-KEY""", Optional keepKeyFile As Boolean = False) As frmMain
         Shutdown()
         Dim keyFile As String = IO.Path.Combine(Folder, "Keyfile.dat")
-        If keyFileText Is Nothing Then IO.File.Delete(keyFile) Else IO.File.WriteAllText(keyFile, keyFileText & vbCrLf)
+        If keepKeyFile Then
+        ElseIf keyFileText Is Nothing Then
+            IO.File.Delete(keyFile)
+        Else
+            IO.File.WriteAllText(keyFile, keyFileText & vbCrLf)
+        End If
         mdlTools.criticalvalue = 0.01
         Dim up As New ManualResetEventSlim()
         uiThread = New Thread(
