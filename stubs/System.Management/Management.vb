@@ -4,8 +4,6 @@
 ' from the processor's identifying fields in /proc/cpuinfo (x86 and Arm), and
 ' Win32_BaseBoard.SerialNumber from /sys/class/dmi/id/board_serial, or /etc/machine-id where that
 ' cannot be read.
-Imports System.Collections
-Imports System.Collections.Generic
 Imports System.IO
 
 Namespace System.Management

@@ -39,6 +39,7 @@ Friend Module AppHost
         End If
         mdlTools.criticalvalue = 0.01
         Dim up As New ManualResetEventSlim()
+        Dim failure As Exception = Nothing
         uiThread = New Thread(
             Sub()
                 Dim answerer As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -47,13 +48,19 @@ Friend Module AppHost
                 ' The default instance that OnCreateMainForm hands to the start; Shown follows its Load.
                 mainForm = My.MyProject.Forms.frmMain
                 AddHandler mainForm.Shown, Sub() up.Set()
-                My.MyApplication.Main(New String() {})
+                Try
+                    My.MyApplication.Main(New String() {})
+                Catch ex As Exception
+                    failure = ex
+                    up.Set()
+                End Try
                 answerer.Dispose()
             End Sub)
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
         uiThread.Start()
         If Not up.Wait(60000) Then Throw New TimeoutException("the main window did not come up")
+        If failure IsNot Nothing Then Throw New InvalidOperationException("the program did not start", failure)
         Return mainForm
     End Function
 
@@ -75,13 +82,6 @@ Friend Module AppHost
         Dim said As String = Nothing
         While Messages.TryDequeue(said) : End While
     End Sub
-
-    ''' <summary>True while the program's thread runs, that is, until it has exited.</summary>
-    Friend ReadOnly Property Running As Boolean
-        Get
-            Return uiThread IsNot Nothing AndAlso uiThread.IsAlive
-        End Get
-    End Property
 
     ''' <summary>Runs a step on the program's thread, where its default form instance lives.</summary>
     Friend Sub OnUI(stepToRun As Action)
