@@ -113,13 +113,7 @@ Friend Module AppHost
             My.MyProject.Application.ApplicationContext.ExitThread()
             Return
         End If
-        Dim forms As Form()
-        Try
-            forms = Application.OpenForms.Cast(Of Form)().ToArray()
-        Catch ex As InvalidOperationException
-            Return
-        End Try
-        For Each open As Form In forms
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             Select Case open.GetType().Name
                 Case "MessageBoxForm"
                     If Not open.Visible Then Continue For
