@@ -14,8 +14,8 @@ Public Class ClassLESA
     Public NXY As Integer
     Public NZ As Integer
     ''' <summary>
-    ''' Inputs are 1-based. These sizes are not the working limits: internal arrays cap NXY and NZ
-    ''' at 20, and validation caps loads at 10 and layers at 12.
+    ''' Inputs are 1-based. These sizes are not the working limits: validation caps NXY and NZ at
+    ''' 20, as the internal arrays do, loads at 10 and layers at 12.
     ''' </summary>
     Public XL(10) As Double
     Public YL(10) As Double
@@ -175,11 +175,14 @@ Public Class ClassLESA
         ElseIf NLD < 1 Or NLD > 10 Then
             MsgBox("Number of contact area must be between 1-6.", MsgBoxStyle.Critical, "NonPAS Error")
             Exit Sub
+        ElseIf NXY > 20 Or NZ > 20 Then
+            MsgBox("Number of XY and Z points must not exceed 20.", MsgBoxStyle.Critical, "NonPAS Error")
+            Exit Sub
         Else
             Select Case Unit
                 Case "SI"
-                    ' The last layer's thickness is not range-checked. In ELSAI it selects the
-                    ' bottom condition: 0 for a half-space, positive for a rigid base.
+                    ' The last layer's thickness is only checked for a negative value. In ELSAI it
+                    ' selects the bottom condition: 0 for a half-space, positive for a rigid base.
                     For i = 1 To NEL
                         If E(i) < 10 Or E(i) > 100000000000 Then
                             MsgBox("Elastic Modulus of layers must be a positive value between 100-10000000000 Mpa.", MsgBoxStyle.Critical, "ClassNonLESA Error")
@@ -188,7 +191,7 @@ Public Class ClassLESA
                             MsgBox("Poisson's ratio of layers must be between a positive value than 0.1-0.5.", MsgBoxStyle.Critical, "ClassNonLESA Error")
                             Exit Sub
                         ElseIf TH(i) < 0.1 Or TH(i) > 100000 Then
-                            If Not i = NEL Then
+                            If Not i = NEL Or TH(i) < 0 Then
                                 MsgBox("Thickness of layers must be a positive value between 0.1-100000 mm.", MsgBoxStyle.Critical, "ClassNonLESA Error")
                                 Exit Sub
                             End If
@@ -210,7 +213,7 @@ Public Class ClassLESA
                             MsgBox("Poisson's ratio of layers must be between a positive value than 0.1-0.5.", MsgBoxStyle.Critical, "ClassNonLESA Error")
                             Exit Sub
                         ElseIf TH(i) < 0.03 Or TH(i) > 3900 Then
-                            If Not i = NEL Then
+                            If Not i = NEL Or TH(i) < 0 Then
                                 MsgBox("Thickness of layers must be a positive value between 0.03-3900 inch.", MsgBoxStyle.Critical, "ClassNonLESA Error")
                                 Exit Sub
                             End If
@@ -223,6 +226,9 @@ Public Class ClassLESA
                         MsgBox("Radius of contact areas must be a positive value between 0.03-400 inch.", MsgBoxStyle.Critical, "ClassNonLESA Error")
                         Exit Sub
                     End If
+                Case Else
+                    MsgBox("System of units must be SI or Imperical.", MsgBoxStyle.Critical, "ClassNonLESA Error")
+                    Exit Sub
             End Select
             ReDim Preserve XL(NLD)
             ReDim Preserve YL(NLD)
@@ -1849,9 +1855,8 @@ Public Class ClassLESA
                 ASS(10, 1, J) = (ASS(3, 3, J) - ASS(3, 1, J)) / 2
                 ASS(10, 2, J) = (ASS(3, 1, J) + ASS(3, 2, J) + ASS(3, 3, J)) / 3
                 ASS(10, 3, J) = ((((((ASS(3, 3, J) - ASS(3, 2, J)) ^ 2 + (ASS(3, 2, J) - ASS(3, 1, J)) ^ 2) + (ASS(3, 1, J) - ASS(3, 3, J)) ^ 2) ^ 0.5))) / 3
-                ' Both unit branches are identical. Any UNIT other than "SI" or "Imperical" leaves
-                ' every result at 0. UNIT here is the public field, not the parameter of
-                ' linearAnalysis.
+                ' Both unit branches are identical. linearAnalysis refuses any other unit. UNIT here
+                ' is the public field, not the parameter of linearAnalysis.
                 Select Case UNIT
                     Case "Imperical"
                         mXstress(J, NZC) = ASS(1, 1, J)
@@ -1884,9 +1889,10 @@ Public Class ClassLESA
                         mMaxshearStress(J, NZC) = ASS(10, 1, J)
                         mNormalOctaStress(J, NZC) = ASS(10, 2, J)
                         mShearOctaStress(J, NZC) = ASS(10, 3, J)
-                        ' GamaXY equals CON2·ASS(2,1,J), the same value stored in mXYStrain.
+                        ' GamaXY equals CON2·ASS(2,1,J), the engineering shear strain stored in
+                        ' mXYStrain; the principal strain takes half of it.
                         GamaXY = (2 * (1 + XNU) * mXYStress(J, NZC)) / EMOD
-                        mHPTS(J, NZC) = (((mXStrain(J, NZC) + mYStrain(J, NZC)) / 2) + ((((mXStrain(J, NZC) - mYStrain(J, NZC)) / 2) ^ 2 + (GamaXY ^ 2)) ^ 0.5))
+                        mHPTS(J, NZC) = (((mXStrain(J, NZC) + mYStrain(J, NZC)) / 2) + ((((mXStrain(J, NZC) - mYStrain(J, NZC)) / 2) ^ 2 + ((GamaXY / 2) ^ 2)) ^ 0.5))
                     Case "SI"
                         mXstress(J, NZC) = ASS(1, 1, J)
                         mYstress(J, NZC) = ASS(1, 2, J)
@@ -1919,7 +1925,7 @@ Public Class ClassLESA
                         mNormalOctaStress(J, NZC) = ASS(10, 2, J)
                         mShearOctaStress(J, NZC) = ASS(10, 3, J)
                         GamaXY = (2 * (1 + XNU) * mXYStress(J, NZC)) / EMOD
-                        mHPTS(J, NZC) = (((mXStrain(J, NZC) + mYStrain(J, NZC)) / 2) + ((((mXStrain(J, NZC) - mYStrain(J, NZC)) / 2) ^ 2 + (GamaXY ^ 2)) ^ 0.5))
+                        mHPTS(J, NZC) = (((mXStrain(J, NZC) + mYStrain(J, NZC)) / 2) + ((((mXStrain(J, NZC) - mYStrain(J, NZC)) / 2) ^ 2 + ((GamaXY / 2) ^ 2)) ^ 0.5))
                 End Select
             Next J
             Select Case SFLAG

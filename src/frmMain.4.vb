@@ -164,8 +164,11 @@ Partial Public Class frmMain
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveLayer.Click
 
-        ' At least one layer row is always kept.
+        ' At least one layer row is always kept. The removed layer is no longer a choice in
+        ' dgvDModel column 1, and the stress points follow the new bottom layer.
         If dgvLayers.RowCount > 1 Then dgvLayers.RowCount = dgvLayers.RowCount - 1
+        CType(dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Remove(CStr(dgvLayers.RowCount + 1))
+        UpdateStressPoints()
 
     End Sub
 
@@ -291,7 +294,9 @@ Partial Public Class frmMain
         'Input checc for negative numbers and decimals
         On Error Resume Next
         ' The editing control is not a TextBox for combo or check box columns, so the cast fails
-        ' there and the error is ignored on purpose.
+        ' there and the error is ignored on purpose. The grid reuses its editing control, so the
+        ' handler is removed first and attached once.
+        RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
         AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
     End Sub
 
@@ -308,6 +313,7 @@ Partial Public Class frmMain
 
     Private Sub dgvXYpoints_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvXYpoints.EditingControlShowing
         'Input checc for negative numbers and decimals
+        RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
         AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
     End Sub
 
@@ -321,6 +327,7 @@ Partial Public Class frmMain
 
     Private Sub dgvZpoints_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvZpoints.EditingControlShowing
         'Input checc for negative numbers and decimals
+        RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
         AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextBox_keyPress
     End Sub
 

@@ -78,9 +78,9 @@ Partial Public Class frmMain
     ' Sub btnAdd_Click - Add new row to the Distress Model and Variation of Structural Response Data Grid.
     Private Sub btnAdd_Click(sender As System.Object, e As System.EventArgs) Handles btnAdd.Click
 
-        ' At 10 rows no row is added, so the defaults below are written over the last existing
-        ' row.
+        ' At 10 rows no row is added, and the rows keep their values.
         If dgvDModel.RowCount >= 10 Then
+            Exit Sub
         Else
             dgvDModel.RowCount = dgvDModel.RowCount + 1
         End If
@@ -200,9 +200,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtLoadR_LostFocus(sender As Object, e As System.EventArgs) Handles txtLoadR.LostFocus
-        ' CInt rounds halves to even, so "2.5" becomes 2 and "3.5" becomes 4. Empty text cannot be
-        ' converted and throws.
-        txtLoadR.Text = CInt(txtLoadR.Text)
+        ' CInt rounds halves to even, so "2.5" becomes 2 and "3.5" becomes 4. Val gives 0 for empty
+        ' text.
+        txtLoadR.Text = CInt(Val(txtLoadR.Text))
     End Sub
 
 #End Region

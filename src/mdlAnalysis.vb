@@ -2,9 +2,9 @@ Module mdlAnalysis
     Public Sub analysis()
         Dim nonlinearcase As Boolean = False
         Dim numberlayers As Integer
-        ' Row 0 is not examined, so only rows 1 onward can switch the run to the nonlinear path.
+        ' Any row, the first one included, can switch the run to the nonlinear path.
         numberlayers = frmMain.dgvLayers.RowCount - 1
-        For i = 1 To numberlayers
+        For i = 0 To numberlayers
             If frmMain.dgvLayers.Rows(i).Cells(4).Value = True Then nonlinearcase = True
         Next
         If nonlinearcase = False Then
@@ -380,8 +380,8 @@ Module mdlAnalysis
                 End Select
 
                 SigmaZ(iterationNumber, ZeroMoosId(i)) = stressZ
-                SigmaX(iterationNumber, ZeroMoosId(i)) = stressY
-                SigmaY(iterationNumber, ZeroMoosId(i)) = stressX
+                SigmaX(iterationNumber, ZeroMoosId(i)) = stressX
+                SigmaY(iterationNumber, ZeroMoosId(i)) = stressY
 
                 If tol(ZeroMoosId(i)) = 1 Then
 
@@ -625,9 +625,7 @@ roh:
 
         count = 0
 
-        ' Byte times Byte stays Byte in VB, so a grid of NXY × NZ above 255 points throws
-        ' OverflowException here.
-        frmMain.dgvResults.RowCount = CByte(objLESA.NXY) * CByte(objLESA.NZ)
+        frmMain.dgvResults.RowCount = objLESA.NXY * objLESA.NZ
 
         For i = 1 To objLESA.NXY
             For j = 1 To objLESA.NZ

@@ -46,7 +46,7 @@ Module mdlButton
     End Sub
 
     ''' <summary>
-    ''' Fills the form from an input file written by saveb, one Input call per field in saveb's
+    ''' Fills the form from an input file written by saveb, one read per field in saveb's
     ''' order. A field that fails to convert, or a row the grids don't have, throws, and the Catch
     ''' shows the message. Fields before that point are already on the form, and the rest of the
     ''' file stays unread.
@@ -61,7 +61,7 @@ Module mdlButton
             frmMain.OFD.Filter = "NonPAS Input File(*.npas)|*.npas"
             frmMain.OFD.FileName = "Pav"
             'select file
-            frmMain.OFD.ShowDialog()
+            If frmMain.OFD.ShowDialog() <> DialogResult.OK Then Exit Sub
             'Input file
             FileOpen(1, frmMain.OFD.FileName, OpenMode.Input)
             ' Raised while fields are filled from the file. Finally lowers it on every exit,
@@ -70,7 +70,8 @@ Module mdlButton
             '_____________________________________________________
             'GENERAL INFORMATION
             'Title
-            Input(1, txt)
+            ' The whole line, since saveb writes the title as it is and it may hold a comma.
+            txt = LineInput(1)
             frmMain.txtTitle.Text = txt
             'System of Unites
             Input(1, txt)
@@ -262,9 +263,11 @@ Module mdlButton
             frmMain.SFD.Filter = "NonPAS Input File(*.npas)|*.npas"
             frmMain.SFD.FileName = "Pav"
             'select file
-            frmMain.SFD.ShowDialog()
+            If frmMain.SFD.ShowDialog() <> DialogResult.OK Then Exit Sub
             'Input file
-            FileOpen(1, frmMain.SFD.FileName, OpenMode.Output)
+            ' Written beside the chosen file and moved over it only when complete, so a save that
+            ' stops at a blank cell leaves the chosen file as it was.
+            FileOpen(1, frmMain.SFD.FileName & ".tmp", OpenMode.Output)
 
             '_____________________________________________________
             'GENERAL INFORMATION
@@ -311,8 +314,7 @@ Module mdlButton
                         Dim temp As Byte
                         temp = MsgBox("Some Data related to Layer Specification are invalid. Enter a valid or zero value and try again.",
                                       vbOKOnly + vbExclamation, Title:="PANA 1.00")
-                        ' Exit Sub still runs Finally, which closes the file with only the lines
-                        ' written so far.
+                        ' Exit Sub still runs Finally, which closes and deletes the partial file.
                         Exit Sub
                     End If
                 Next
@@ -462,6 +464,7 @@ Module mdlButton
             Dim mylayer(0 To 0) As Integer
             mylayer(0) = 1
             FileClose(mylayer)
+            My.Computer.FileSystem.MoveFile(frmMain.SFD.FileName & ".tmp", frmMain.SFD.FileName, True)
             Exit Sub
 
         Catch ex As Exception
@@ -471,6 +474,7 @@ Module mdlButton
                     Title:="NonPAS")
         Finally
             FileClose(1)
+            IO.File.Delete(frmMain.SFD.FileName & ".tmp")
         End Try
     End Sub
 
@@ -486,7 +490,7 @@ Module mdlButton
             frmMain.SFD.Filter = "Report File(*.txt)|*.txt"
             frmMain.SFD.FileName = "Report"
             'select file
-            frmMain.SFD.ShowDialog()
+            If frmMain.SFD.ShowDialog() <> DialogResult.OK Then Exit Sub
             'Input file
             FileOpen(1, frmMain.SFD.FileName, OpenMode.Output)
 
@@ -796,7 +800,7 @@ Module mdlButton
             frmMain.SFD.Filter = "Report File(*.txt)|*.txt"
             frmMain.SFD.FileName = "Report"
             'select file
-            frmMain.SFD.ShowDialog()
+            If frmMain.SFD.ShowDialog() <> DialogResult.OK Then Exit Sub
             'Input file
             FileOpen(1, frmMain.SFD.FileName, OpenMode.Output)
 
@@ -969,9 +973,8 @@ Module mdlButton
             ' The bound comes from dgvDModel, but the rows are read from dgvDesignResults, which
             ' must have at least as many rows.
             For i = 0 To frmMain.dgvDModel.Rows.Count - 1
-                ' Allowable N is converted to Integer, which rounds to the nearest whole number
-                ' with ties to even, so 2.5 becomes 2. A value above 2,147,483,647 overflows, the
-                ' Catch shows the message, and the report stops there. Damage, held as text in the
+                ' Allowable N is printed rounded to a whole number, whatever its size, so 2.6
+                ' becomes 3. Damage, held as text in the
                 ' grid, is read as a number and formatted with two decimals, so 0.004 prints as 0.00.
                 PrintLine(1, frmMain.dgvDesignResults.Rows(i).Cells(0).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(1).Value,
@@ -980,7 +983,7 @@ Module mdlButton
                       frmMain.dgvDesignResults.Rows(i).Cells(4).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(5).Value,
                       frmMain.dgvDesignResults.Rows(i).Cells(6).Value,
-                      CType(frmMain.dgvDesignResults.Rows(i).Cells(7).Value, Integer),
+                      Format(CDbl(frmMain.dgvDesignResults.Rows(i).Cells(7).Value), "0"),
                       Format(CDbl(frmMain.dgvDesignResults.Rows(i).Cells(8).Value), "0.00"))
             Next
             PrintLine(1, "--------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------")

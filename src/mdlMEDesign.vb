@@ -274,8 +274,8 @@ Public Module mdlMEDesign
 
 
                 Espre3(M, DZ(J)) = stress3
-                Espre(M, DZ(J)) = stress2
-                Espre4(M, DZ(J)) = stress1
+                Espre(M, DZ(J)) = stress1
+                Espre4(M, DZ(J)) = stress2
                 If VISCO(DZ(J)) = 1 Then
                     ' K-θ: E = HPT·(θ/Ppc)^HPTB. Unlike the other models, it has no Ppc
                     ' multiplier.

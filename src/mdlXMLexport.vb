@@ -25,7 +25,7 @@ Module mdlXMLexport
             ' its False default, so the export proceeds only when the dialog returns OK.
             If Not SaveDlg.CheckFileExists And SaveDlg.ShowDialog() = DialogResult.OK Then
                 savePath = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, SaveDlg.FileName)
-                Dim wb As New XLWorkbook()
+                Using wb As New XLWorkbook()
                 Dim i As Integer
                 Dim k As Integer = 0
                 Dim j As Integer = 0
@@ -56,6 +56,7 @@ Module mdlXMLexport
                 Next
                 ' Saves to the full path chosen in the dialog.
                 wb.SaveAs(SaveDlg.FileName)
+                End Using
                 answer = MsgBox("Report has been written successfully. Do you want to open it?", vbInformation + vbOKCancel, "NonPAS")
                 If answer = vbOK Then
                     ' Opens the file with whatever program Windows associates with .xlsx.
@@ -89,7 +90,7 @@ Module mdlXMLexport
             }
             If Not SaveDlg.CheckFileExists And SaveDlg.ShowDialog() = DialogResult.OK Then
                 savePath = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, SaveDlg.FileName)
-                Dim wb As New XLWorkbook()
+                Using wb As New XLWorkbook()
                 Dim i As Integer
                 Dim k As Integer = 0
                 Dim j As Integer = 0
@@ -114,6 +115,7 @@ Module mdlXMLexport
                     Next
                 Next
                 wb.SaveAs(SaveDlg.FileName)
+                End Using
                 answer = MsgBox("Report has been written successfully. Do you want to open it?", vbInformation + vbOKCancel, "NonPAS")
                 If answer = vbOK Then
                     Process.Start(SaveDlg.FileName)

@@ -36,7 +36,7 @@ Public Class FileTests
     ''' <summary>A case unlike the defaults in every field that Save writes.</summary>
     Private Sub FillCase(imperial As Boolean, damage As Boolean)
         OnUI(Sub()
-                 form.txtTitle.Text = "Round trip case"
+                 form.txtTitle.Text = "Round trip, case"
                  If imperial Then
                      form.rbEMPERICAL.Checked = True
                      form.btnNew.PerformClick()
@@ -100,7 +100,7 @@ Public Class FileTests
         Click(form.btnSave, PathOf("case.npas"))
         Assert.Empty(TakeMessages())
         Dim lines As String() = IO.File.ReadAllLines(PathOf("case.npas"))
-        Assert.Equal({"Round trip case", "Imperical", "50", "0.005", "14.696", "3", "True", "True", "5"}, lines.Take(9).Select(Function(l) l.Trim()))
+        Assert.Equal({"Round trip, case", "Imperical", "50", "0.005", "14.696", "3", "True", "True", "5"}, lines.Take(9).Select(Function(l) l.Trim()))
         Assert.Equal({"1", "450000", "0.35", "4", "False", "K-Teta"}, lines.Skip(9).Take(6))
         Assert.Equal({"650", "5.5"}, lines(9 + 5 * 14).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Take(2))
         Dim rest As String() = lines.Skip(9 + 5 * 14 + 3).Select(Function(l) l.Trim()).ToArray()
@@ -126,20 +126,38 @@ Public Class FileTests
     End Sub
 
     <Theory>
-    <InlineData("layer", "Some Data related to Layer Specification are invalid. Enter a valid or zero value and try again.", 9)>
-    <InlineData("xy", "Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.", 9 + 4 * 14 + 3)>
-    <InlineData("z", "Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.", 9 + 4 * 14 + 3)>
-    Public Sub SaveStopsAtAnEmptyCell(grid As String, message As String, linesWritten As Integer)
+    <InlineData("layer", "Some Data related to Layer Specification are invalid. Enter a valid or zero value and try again.")>
+    <InlineData("xy", "Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.")>
+    <InlineData("z", "Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.")>
+    Public Sub SaveStopsAtAnEmptyCellAndKeepsTheFileItWouldReplace(grid As String, message As String)
+        Click(form.btnSave, PathOf("case.npas"))
+        Dim saved As String = IO.File.ReadAllText(PathOf("case.npas"))
         OnUI(Sub()
+                 ' As a user who answers Yes to replacing the file.
+                 form.SFD.OverwritePrompt = False
                  Select Case grid
                      Case "layer" : form.dgvLayers.Rows(2).Cells(9).Value = Nothing
                      Case "xy" : form.dgvXYpoints.Rows(0).Cells(2).Value = ""
                      Case "z" : form.dgvZpoints.Rows(0).Cells(1).Value = Nothing
                  End Select
              End Sub)
-        Click(form.btnSave, PathOf("part.npas"))
+        Click(form.btnSave, PathOf("case.npas"))
         Assert.Equal({message}, TakeMessages())
-        Assert.Equal(linesWritten, IO.File.ReadAllLines(PathOf("part.npas")).Length)
+        Assert.Equal(saved, IO.File.ReadAllText(PathOf("case.npas")))
+        Assert.Equal({PathOf("case.npas")}, IO.Directory.GetFiles(folder))
+    End Sub
+
+    <Fact>
+    Public Sub CancelInAFileDialogWritesAndReadsNothing()
+        RunBehindTheCheck(False)
+        OnUI(Sub() form.txtTitle.Text = "Kept")
+        Dim before As String() = IO.Directory.GetFiles(Environment.CurrentDirectory)
+        For Each button In {form.btnSave, form.btnReport, form.btnOpen}
+            Click(button)
+        Next
+        Assert.Empty(TakeMessages())
+        Assert.Equal(before, IO.Directory.GetFiles(Environment.CurrentDirectory))
+        Assert.Equal("Kept", OnUI(Function() form.txtTitle.Text))
     End Sub
 
     <Fact>
@@ -202,7 +220,27 @@ Public Class FileTests
         Dim result As String = lines(Array.FindIndex(lines, Function(l) l.StartsWith("Damage Model           Layer")) + 2)
         Assert.StartsWith("HMA Fatigue", result)
         Dim values As String() = result.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-        Assert.Equal({CStr(CInt(results(7).Value)), CStr(results(8).Value)}, values.Skip(values.Length - 2))
+        Assert.Equal({Format(CDbl(results(7).Value), "0"), CStr(results(8).Value)}, values.Skip(values.Length - 2))
+    End Sub
+
+    <Fact>
+    Public Sub DesignReportWritesAllowableRepetitionsBeyondTheIntegerRange()
+        mdlTools.criticalvalue = 3.14159
+        OnUI(Sub()
+                 form.chbMEDesign.Checked = True
+                 form.Tabmain.SelectedIndex = 4
+                 form.btnAdd.PerformClick()
+                 form.dgvDModel.Rows(0).Cells(3).Value = 1000000000000.0
+                 form.btnRUN.PerformClick()
+             End Sub)
+        Click(form.btnReport, PathOf("design.txt"))
+        Assert.Empty(TakeMessages())
+        Dim allowable As Double = CDbl(OnUI(Function() form.dgvDesignResults.Rows(0).Cells(7).Value))
+        Assert.True(allowable > Integer.MaxValue)
+        Dim lines As String() = IO.File.ReadAllLines(PathOf("design.txt"))
+        Dim values As String() = lines(Array.FindIndex(lines, Function(l) l.StartsWith("Damage Model           Layer")) + 2).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(Format(allowable, "0"), values(values.Length - 2))
+        Assert.Equal("", lines.Last())
     End Sub
 
     <Fact>

@@ -67,6 +67,12 @@ Public Class InputTests
     Public Sub RemoveLayerKeepsOneLayer()
         OnUI(Sub()
                  form.Tabmain.SelectedIndex = 1
+                 ' The layer choices of the distress models and the stress point of the new bottom
+                 ' layer follow a removal.
+                 form.btnRemoveLayer.PerformClick()
+                 Dim layerList = CType(form.dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Cast(Of String)()
+                 Assert.Equal("1 2 3", String.Join(" ", layerList))
+                 Assert.Equal("50.00 175.00 275.00", Column(form.dgvLayers, 12))
                  For i = 1 To 5
                      form.btnRemoveLayer.PerformClick()
                  Next
@@ -139,6 +145,11 @@ Public Class InputTests
                  form.Tabmain.SelectedIndex = 2
                  form.chbMEDesign.Checked = True
                  Assert.Equal({False, False, False, True, True, True}, {form.GB4_1.Enabled, form.GB4_2.Enabled, form.GB4_3.Enabled, form.GB5_1.Enabled, form.GB5_2.Enabled, form.txtLoadR.Visible})
+                 ' Load repetitions left empty become 0 when the box loses focus.
+                 form.txtLoadR.Focus()
+                 form.txtLoadR.Text = ""
+                 form.txtTP.Focus()
+                 Assert.Equal("0", form.txtLoadR.Text)
                  form.chbMEDesign.Checked = False
                  Assert.Equal({True, True, True, False, False, False}, {form.GB4_1.Enabled, form.GB4_2.Enabled, form.GB4_3.Enabled, form.GB5_1.Enabled, form.GB5_2.Enabled, form.txtLoadR.Visible})
              End Sub)
@@ -182,12 +193,16 @@ Public Class InputTests
         OnUI(Sub()
                  form.chbMEDesign.Checked = True
                  form.Tabmain.SelectedIndex = 4
-                 For i = 1 To 11
+                 For i = 1 To 10
                      form.btnAdd.PerformClick()
                  Next
-                 Assert.Equal(10, form.dgvDModel.RowCount)
                  Dim last = form.dgvDModel.Rows(9).Cells
                  Assert.Equal("10 1 HMA Fatigue 0.414 3.291 0.854", String.Join(" ", last(0).Value, last(1).Value, last(2).Value, last(3).Value, last(4).Value, last(5).Value))
+                 ' An eleventh Add leaves the tenth row as the user set it.
+                 last(1).Value = "3" : last(3).Value = 0.5
+                 form.btnAdd.PerformClick()
+                 Assert.Equal(10, form.dgvDModel.RowCount)
+                 Assert.Equal("10 3 HMA Fatigue 0.5", String.Join(" ", last(0).Value, last(1).Value, last(2).Value, last(3).Value))
                  For i = 1 To 11
                      form.btnRemove.PerformClick()
                  Next

@@ -87,6 +87,11 @@ Public Class RunTests
                  ' Deflection falls off away from the load, and the surface under it is compressed.
                  Assert.True(Num(form.dgvResults.Rows(0).Cells(18).Value) > Num(form.dgvResults.Rows(3).Cells(18).Value))
                  Assert.Equal(750, Num(form.dgvResults.Rows(0).Cells(6).Value), 0.5)
+                 ' The horizontal principal strain takes half of the engineering shear strain.
+                 Dim off = form.dgvResults.Rows(4).Cells
+                 Dim ex As Double = Num(off(7).Value), ey As Double = Num(off(8).Value), gxy As Double = Num(off(13).Value)
+                 Assert.True(Math.Abs(gxy) > 1)
+                 Assert.Equal((ex + ey) / 2 - Math.Sqrt(((ex - ey) / 2) ^ 2 + (gxy / 2) ^ 2), Num(off(34).Value), 0.01)
              End Sub)
     End Sub
 
@@ -140,6 +145,57 @@ Public Class RunTests
                  Assert.Equal(1, form.dgvResults.RowCount)
                  Assert.True(IsNumeric(form.dgvResults.Rows(0).Cells(6).Value))
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FirstLayerAloneNonlinearRunsTheNonlinearAnalysis()
+        Dim logFile As String = IO.Path.Combine(AppHost.Folder, "NonlinearModulus.txt")
+        IO.File.Delete(logFile)
+        OnUI(Sub()
+                 NonlinearLayers(1)
+                 form.dgvLayers.Rows(0).Cells(8).Value = 120000
+                 form.dgvLayers.Rows(0).Cells(9).Value = 0.53
+                 Run()
+             End Sub)
+        Assert.Empty(TakeMessages())
+        Dim log As String = IO.File.ReadAllText(logFile)
+        Assert.NotEmpty(Iterations(log, 1))
+        Assert.Equal(FinalModulus(log, 1), Num(OnUI(Function() form.dgvLayers.Rows(0).Cells(1).Value)), 0.05)
+    End Sub
+
+    ''' <summary>
+    ''' A pass's X and Y stresses in the log are those of a linear run at the same point with the
+    ''' same moduli: the geostatic part, the same for both, drops out of their difference.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub NonlinearLogGivesEachHorizontalStressUnderItsOwnAxis(design As Boolean)
+        OnUI(Sub()
+                 NonlinearLayers(3)
+                 form.udNonlinearMethod.Value = 2
+                 form.txtSlopeNonlinear.Text = "0.50"
+                 form.chbMEDesign.Checked = design
+                 form.Tabmain.SelectedIndex = 4
+                 If design Then form.btnAdd.PerformClick()
+                 Run()
+             End Sub)
+        Assert.Empty(TakeMessages())
+        Dim first As Double() = Iterations(IO.File.ReadAllText(IO.Path.Combine(AppHost.Folder, "NonlinearModulus.txt")), 3)(0)
+        OnUI(Sub()
+                 ' Single axle and tire: the point is at X, and at Y moved by the slope times its depth.
+                 Dim depth As Double = Num(form.dgvLayers.Rows(2).Cells(12).Value)
+                 NonlinearLayers()
+                 form.chbMEDesign.Checked = False
+                 form.dgvLayers.Rows(2).Cells(1).Value = first(0)
+                 form.dgvXYpoints.Rows(0).Cells(1).Value = Num(form.txtXNonlinear.Text)
+                 form.dgvXYpoints.Rows(0).Cells(2).Value = Num(form.txtYNonlinear.Text) + Num(form.txtSlopeNonlinear.Text) * depth
+                 form.dgvZpoints.Rows(0).Cells(1).Value = depth
+                 Run()
+             End Sub)
+        Dim cells = OnUI(Function() form.dgvResults.Rows(0).Cells)
+        Assert.True(Math.Abs(first(2) - first(3)) > 1)
+        Assert.Equal(Num(cells(4).Value) - Num(cells(5).Value), first(2) - first(3), 0.01)
     End Sub
 
     ''' <summary>The modulus each model gives for three stresses, as the model's equation states it.</summary>
@@ -248,6 +304,7 @@ Public Class RunTests
         Dim principal As Double() = firstPass(True)
         Assert.Equal(normal.Sum(), principal.Sum(), 0.01)
         Assert.Equal(principal.Max(), principal(0))
+        Assert.Equal(principal.Min(), principal(2))
         Assert.True(principal.Max() > normal.Max() + 0.01, "the major principal stress exceeds every normal stress")
         Assert.True(principal.Min() < normal.Min() - 0.01, "the minor principal stress is below every normal stress")
     End Sub
@@ -270,6 +327,10 @@ Public Class RunTests
     <InlineData("E", 5, "Imperical", "Elastic Modulus of layers must be a positive value between 10-1000000000 psi.")>
     <InlineData("TH", 0.01, "Imperical", "Thickness of layers must be a positive value between 0.03-3900 inch.")>
     <InlineData("RADIUS", 500, "Imperical", "Radius of contact areas must be a positive value between 0.03-400 inch.")>
+    <InlineData("last TH", -5, "SI", "Thickness of layers must be a positive value between 0.1-100000 mm.")>
+    <InlineData("NXY", 21, "SI", "Number of XY and Z points must not exceed 20.")>
+    <InlineData("NZ", 21, "SI", "Number of XY and Z points must not exceed 20.")>
+    <InlineData("E", 5, "Imperial", "System of units must be SI or Imperical.")>
     Public Sub ClassLESARefusesInvalidInputAndComputesNothing(input As String, value As Double, unit As String, message As String)
         Dim lesa As New ClassLESA With {.RegCode = "A123-B345-C567-D789", .UNIT = unit, .NEL = 2, .NLD = 1, .NXY = 1, .NZ = 1, .PRES = 100, .RADIUS = 6}
         lesa.E(1) = 100000 : lesa.E(2) = 50000 : lesa.V(1) = 0.35 : lesa.V(2) = 0.4 : lesa.TH(1) = 10
@@ -281,6 +342,9 @@ Public Class RunTests
             Case "E" : lesa.E(1) = value
             Case "V" : lesa.V(1) = value
             Case "TH" : lesa.TH(1) = value
+            Case "last TH" : lesa.TH(2) = value
+            Case "NXY" : lesa.NXY = CInt(value)
+            Case "NZ" : lesa.NZ = CInt(value)
             Case "PRES" : lesa.PRES = value
             Case "RADIUS" : lesa.RADIUS = value
         End Select
