@@ -1,6 +1,0 @@
-Imports ClosedXML.Excel
-
-Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
-
-End Class
