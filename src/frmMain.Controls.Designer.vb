@@ -40,7 +40,7 @@ Partial Class frmMain
     Friend WithEvents txtCPUid As System.Windows.Forms.TextBox
     Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents Label37 As System.Windows.Forms.Label
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents btnExport As System.Windows.Forms.Button
     Friend WithEvents chbPriStress As System.Windows.Forms.CheckBox
     Friend WithEvents TAB9 As System.Windows.Forms.TabPage
     Friend WithEvents GB5_2 As System.Windows.Forms.GroupBox

@@ -103,17 +103,17 @@ Partial Class frmMain
         Me.btnRemoveLayer = New System.Windows.Forms.Button()
         Me.dgvLayers = New System.Windows.Forms.DataGridView()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.VehicleName = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Type1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Weight1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Type2 = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.ResilientModulus = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PoissonsRatio = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.LayerThickness = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Nonlinear = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.Model = New System.Windows.Forms.DataGridViewComboBoxColumn()
-        Me.Single1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Weight2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Single2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Type3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Weight3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Single3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Density = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.K0 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.K1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.K2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.K3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.K4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SPDepth = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.PHI = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.TAB3 = New System.Windows.Forms.TabPage()
@@ -133,7 +133,7 @@ Partial Class frmMain
         Me.lblTW = New System.Windows.Forms.Label()
         Me.lblTR = New System.Windows.Forms.Label()
         Me.lblTP = New System.Windows.Forms.Label()
-        Me.dfsdfs = New System.Windows.Forms.GroupBox()
+        Me.gbTiresConfiguration = New System.Windows.Forms.GroupBox()
         Me.txtDisTire = New System.Windows.Forms.TextBox()
         Me.txtDisAxle = New System.Windows.Forms.TextBox()
         Me.Label18 = New System.Windows.Forms.Label()
@@ -215,7 +215,7 @@ Partial Class frmMain
         Me.DataGridViewTextBoxColumn21 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn22 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn23 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.btnExport = New System.Windows.Forms.Button()
         Me.TAB4 = New System.Windows.Forms.TabPage()
         Me.RTB = New System.Windows.Forms.RichTextBox()
         Me.TAB7 = New System.Windows.Forms.TabPage()
@@ -267,7 +267,7 @@ Partial Class frmMain
         Me.TAB3.SuspendLayout()
         Me.GroupBox6.SuspendLayout()
         Me.GroupBox4.SuspendLayout()
-        Me.dfsdfs.SuspendLayout()
+        Me.gbTiresConfiguration.SuspendLayout()
         Me.TAB5.SuspendLayout()
         Me.GB4_3.SuspendLayout()
         CType(Me.dgvZpoints, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -849,7 +849,7 @@ Partial Class frmMain
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dgvLayers.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.dgvLayers.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgvLayers.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1, Me.VehicleName, Me.Type1, Me.Weight1, Me.Type2, Me.Model, Me.Single1, Me.Weight2, Me.Single2, Me.Type3, Me.Weight3, Me.Single3, Me.SPDepth, Me.PHI})
+        Me.dgvLayers.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1, Me.ResilientModulus, Me.PoissonsRatio, Me.LayerThickness, Me.Nonlinear, Me.Model, Me.Density, Me.K0, Me.K1, Me.K2, Me.K3, Me.K4, Me.SPDepth, Me.PHI})
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
@@ -882,47 +882,47 @@ Partial Class frmMain
         Me.DataGridViewTextBoxColumn1.ToolTipText = "Vehicle Number"
         Me.DataGridViewTextBoxColumn1.Width = 45
         '
-        'VehicleName
+        'ResilientModulus
         '
-        Me.VehicleName.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.VehicleName.HeaderText = "Resilient Modulus"
-        Me.VehicleName.Name = "VehicleName"
-        Me.VehicleName.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.VehicleName.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.VehicleName.ToolTipText = "Description of vehicle"
-        Me.VehicleName.Width = 70
+        Me.ResilientModulus.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.ResilientModulus.HeaderText = "Resilient Modulus"
+        Me.ResilientModulus.Name = "ResilientModulus"
+        Me.ResilientModulus.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.ResilientModulus.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.ResilientModulus.ToolTipText = "Description of vehicle"
+        Me.ResilientModulus.Width = 70
         '
-        'Type1
+        'PoissonsRatio
         '
-        Me.Type1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Type1.FillWeight = 130.0!
-        Me.Type1.HeaderText = "Poisson's Ratio"
-        Me.Type1.Name = "Type1"
-        Me.Type1.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.Type1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Type1.ToolTipText = "Type of 1st Axle"
-        Me.Type1.Width = 65
+        Me.PoissonsRatio.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.PoissonsRatio.FillWeight = 130.0!
+        Me.PoissonsRatio.HeaderText = "Poisson's Ratio"
+        Me.PoissonsRatio.Name = "PoissonsRatio"
+        Me.PoissonsRatio.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.PoissonsRatio.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.PoissonsRatio.ToolTipText = "Type of 1st Axle"
+        Me.PoissonsRatio.Width = 65
         '
-        'Weight1
+        'LayerThickness
         '
-        Me.Weight1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.LayerThickness.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.Weight1.DefaultCellStyle = DataGridViewCellStyle4
-        Me.Weight1.HeaderText = "Thickness"
-        Me.Weight1.Name = "Weight1"
-        Me.Weight1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Weight1.ToolTipText = "Weight of 1st axle in Ton"
-        Me.Weight1.Width = 70
+        Me.LayerThickness.DefaultCellStyle = DataGridViewCellStyle4
+        Me.LayerThickness.HeaderText = "Thickness"
+        Me.LayerThickness.Name = "LayerThickness"
+        Me.LayerThickness.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.LayerThickness.ToolTipText = "Weight of 1st axle in Ton"
+        Me.LayerThickness.Width = 70
         '
-        'Type2
+        'Nonlinear
         '
-        Me.Type2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Type2.HeaderText = "Nonlinear"
-        Me.Type2.Name = "Type2"
-        Me.Type2.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Type2.ToolTipText = "Type of 2nd Axle"
-        Me.Type2.Width = 70
+        Me.Nonlinear.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Nonlinear.HeaderText = "Nonlinear"
+        Me.Nonlinear.Name = "Nonlinear"
+        Me.Nonlinear.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Nonlinear.ToolTipText = "Type of 2nd Axle"
+        Me.Nonlinear.Width = 70
         '
         'Model
         '
@@ -933,63 +933,63 @@ Partial Class frmMain
         Me.Model.Name = "Model"
         Me.Model.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         '
-        'Single1
+        'Density
         '
-        Me.Single1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Single1.HeaderText = "Density"
-        Me.Single1.Name = "Single1"
-        Me.Single1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Single1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Single1.ToolTipText = "Type of wheels for 1st axle (select if wheels are single)"
-        Me.Single1.Width = 60
+        Me.Density.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.Density.HeaderText = "Density"
+        Me.Density.Name = "Density"
+        Me.Density.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Density.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Density.ToolTipText = "Type of wheels for 1st axle (select if wheels are single)"
+        Me.Density.Width = 60
         '
-        'Weight2
+        'K0
         '
-        Me.Weight2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Weight2.HeaderText = "K0"
-        Me.Weight2.Name = "Weight2"
-        Me.Weight2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Weight2.ToolTipText = "Weight of 2nd axle in Ton"
-        Me.Weight2.Width = 50
+        Me.K0.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.K0.HeaderText = "K0"
+        Me.K0.Name = "K0"
+        Me.K0.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.K0.ToolTipText = "Weight of 2nd axle in Ton"
+        Me.K0.Width = 50
         '
-        'Single2
+        'K1
         '
-        Me.Single2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Single2.HeaderText = "K1"
-        Me.Single2.Name = "Single2"
-        Me.Single2.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Single2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Single2.ToolTipText = "Type of wheels for 2nd axle (select if wheels are single)"
-        Me.Single2.Width = 70
+        Me.K1.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.K1.HeaderText = "K1"
+        Me.K1.Name = "K1"
+        Me.K1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.K1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.K1.ToolTipText = "Type of wheels for 2nd axle (select if wheels are single)"
+        Me.K1.Width = 70
         '
-        'Type3
+        'K2
         '
-        Me.Type3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Type3.HeaderText = "K2"
-        Me.Type3.Name = "Type3"
-        Me.Type3.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Type3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Type3.ToolTipText = "Type of 3rd Axle"
-        Me.Type3.Width = 60
+        Me.K2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.K2.HeaderText = "K2"
+        Me.K2.Name = "K2"
+        Me.K2.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.K2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.K2.ToolTipText = "Type of 3rd Axle"
+        Me.K2.Width = 60
         '
-        'Weight3
+        'K3
         '
-        Me.Weight3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Weight3.HeaderText = "K3"
-        Me.Weight3.Name = "Weight3"
-        Me.Weight3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Weight3.ToolTipText = "Weight of 3rd axle in Ton"
-        Me.Weight3.Width = 60
+        Me.K3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.K3.HeaderText = "K3"
+        Me.K3.Name = "K3"
+        Me.K3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.K3.ToolTipText = "Weight of 3rd axle in Ton"
+        Me.K3.Width = 60
         '
-        'Single3
+        'K4
         '
-        Me.Single3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.Single3.HeaderText = "K4"
-        Me.Single3.Name = "Single3"
-        Me.Single3.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Single3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Single3.ToolTipText = "Type of wheels for 3rd axle (select if wheels are single)"
-        Me.Single3.Width = 60
+        Me.K4.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.K4.HeaderText = "K4"
+        Me.K4.Name = "K4"
+        Me.K4.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.K4.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.K4.ToolTipText = "Type of wheels for 3rd axle (select if wheels are single)"
+        Me.K4.Width = 60
         '
         'SPDepth
         '
@@ -1011,7 +1011,7 @@ Partial Class frmMain
         '
         Me.TAB3.Controls.Add(Me.GroupBox6)
         Me.TAB3.Controls.Add(Me.GroupBox4)
-        Me.TAB3.Controls.Add(Me.dfsdfs)
+        Me.TAB3.Controls.Add(Me.gbTiresConfiguration)
         Me.TAB3.ImageIndex = 2
         Me.TAB3.Location = New System.Drawing.Point(4, 34)
         Me.TAB3.Name = "TAB3"
@@ -1193,23 +1193,23 @@ Partial Class frmMain
         Me.lblTP.TabIndex = 0
         Me.lblTP.Text = "Tire pressure:"
         '
-        'dfsdfs
+        'gbTiresConfiguration
         '
-        Me.dfsdfs.Controls.Add(Me.txtDisTire)
-        Me.dfsdfs.Controls.Add(Me.txtDisAxle)
-        Me.dfsdfs.Controls.Add(Me.Label18)
-        Me.dfsdfs.Controls.Add(Me.cmbTireType)
-        Me.dfsdfs.Controls.Add(Me.cmbAxleType)
-        Me.dfsdfs.Controls.Add(Me.Label17)
-        Me.dfsdfs.Controls.Add(Me.Label16)
-        Me.dfsdfs.Controls.Add(Me.Label15)
-        Me.dfsdfs.ForeColor = System.Drawing.Color.Navy
-        Me.dfsdfs.Location = New System.Drawing.Point(20, 129)
-        Me.dfsdfs.Name = "dfsdfs"
-        Me.dfsdfs.Size = New System.Drawing.Size(494, 92)
-        Me.dfsdfs.TabIndex = 4
-        Me.dfsdfs.TabStop = False
-        Me.dfsdfs.Text = "Tires Configuration"
+        Me.gbTiresConfiguration.Controls.Add(Me.txtDisTire)
+        Me.gbTiresConfiguration.Controls.Add(Me.txtDisAxle)
+        Me.gbTiresConfiguration.Controls.Add(Me.Label18)
+        Me.gbTiresConfiguration.Controls.Add(Me.cmbTireType)
+        Me.gbTiresConfiguration.Controls.Add(Me.cmbAxleType)
+        Me.gbTiresConfiguration.Controls.Add(Me.Label17)
+        Me.gbTiresConfiguration.Controls.Add(Me.Label16)
+        Me.gbTiresConfiguration.Controls.Add(Me.Label15)
+        Me.gbTiresConfiguration.ForeColor = System.Drawing.Color.Navy
+        Me.gbTiresConfiguration.Location = New System.Drawing.Point(20, 129)
+        Me.gbTiresConfiguration.Name = "gbTiresConfiguration"
+        Me.gbTiresConfiguration.Size = New System.Drawing.Size(494, 92)
+        Me.gbTiresConfiguration.TabIndex = 4
+        Me.gbTiresConfiguration.TabStop = False
+        Me.gbTiresConfiguration.Text = "Tires Configuration"
         '
         'txtDisTire
         '
@@ -1710,7 +1710,7 @@ Partial Class frmMain
         'TAB6
         '
         Me.TAB6.Controls.Add(Me.gbDamageAnalysis)
-        Me.TAB6.Controls.Add(Me.Button3)
+        Me.TAB6.Controls.Add(Me.btnExport)
         Me.TAB6.ImageIndex = 6
         Me.TAB6.Location = New System.Drawing.Point(4, 34)
         Me.TAB6.Name = "TAB6"
@@ -2193,15 +2193,15 @@ Partial Class frmMain
         Me.DataGridViewTextBoxColumn23.ReadOnly = True
         Me.DataGridViewTextBoxColumn23.Width = 78
         '
-        'Button3
+        'btnExport
         '
-        Me.Button3.Image = My.Resources.Resources.iconfinder_excel_272703
-        Me.Button3.Location = New System.Drawing.Point(955, 350)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(32, 29)
-        Me.Button3.TabIndex = 9
-        Me.Button3.Tag = "Export to excel"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.btnExport.Image = My.Resources.Resources.iconfinder_excel_272703
+        Me.btnExport.Location = New System.Drawing.Point(955, 350)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(32, 29)
+        Me.btnExport.TabIndex = 9
+        Me.btnExport.Tag = "Export to excel"
+        Me.btnExport.UseVisualStyleBackColor = True
         '
         'TAB4
         '
@@ -2608,8 +2608,8 @@ Partial Class frmMain
         Me.GroupBox6.PerformLayout()
         Me.GroupBox4.ResumeLayout(False)
         Me.GroupBox4.PerformLayout()
-        Me.dfsdfs.ResumeLayout(False)
-        Me.dfsdfs.PerformLayout()
+        Me.gbTiresConfiguration.ResumeLayout(False)
+        Me.gbTiresConfiguration.PerformLayout()
         Me.TAB5.ResumeLayout(False)
         Me.GB4_3.ResumeLayout(False)
         CType(Me.dgvZpoints, System.ComponentModel.ISupportInitialize).EndInit()

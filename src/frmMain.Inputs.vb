@@ -162,7 +162,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveLayer.Click
+    Private Sub btnRemoveLayer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveLayer.Click
 
         ' At least one layer row is always kept. The removed layer is no longer a choice in
         ' dgvDModel column 1, and the stress points follow the new bottom layer.
@@ -172,7 +172,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLayer.Click
+    Private Sub btnAddLayer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddLayer.Click
 
         Dim i As Integer
         Dim c As DataGridViewComboBoxColumn

@@ -3,8 +3,8 @@ Imports System.Xml.XPath
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Sub Button 3 Export Data To XML"
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+#Region "Export Data To Excel"
+    Private Sub btnExport_Click(sender As System.Object, e As System.EventArgs) Handles btnExport.Click
 
         ' MEDesignSetting keeps exactly one results grid visible, so only one export runs. If an
         ' export throws, the wait cursor is not reset.
@@ -49,7 +49,7 @@ Partial Public Class frmMain
 
     End Sub
 
-#Region "X Design"
+#Region "ME Design"
 
     'Sub chbMEDesign_CheckChanged
     Private Sub chbMEDesign_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chbMEDesign.CheckedChanged

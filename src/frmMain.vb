@@ -17,7 +17,7 @@ Partial Public Class frmMain
     Friend WithEvents TAB2 As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents TAB3 As System.Windows.Forms.TabPage
-    Friend WithEvents dfsdfs As System.Windows.Forms.GroupBox
+    Friend WithEvents gbTiresConfiguration As System.Windows.Forms.GroupBox
     Friend WithEvents TAB5 As System.Windows.Forms.TabPage
     Friend WithEvents TAB6 As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
@@ -101,25 +101,25 @@ Partial Public Class frmMain
     Friend WithEvents HPTS As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents dgvDesignResults As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents VehicleName As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Type1 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Weight1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ResilientModulus As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PoissonsRatio As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LayerThickness As System.Windows.Forms.DataGridViewTextBoxColumn
     ''' <summary>
     ''' Check box cells hold Boolean values, but the new row and unset cells can hold Nothing or
     ''' DBNull, so a read must allow for a non-Boolean value.
     ''' </summary>
-    Friend WithEvents Type2 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents Nonlinear As System.Windows.Forms.DataGridViewCheckBoxColumn
     ''' <summary>
     ''' A combo box cell whose value is not among the column's Items raises the grid's DataError
     ''' event. Values loaded into this column must match an item exactly.
     ''' </summary>
     Friend WithEvents Model As System.Windows.Forms.DataGridViewComboBoxColumn
-    Friend WithEvents Single1 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Weight2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Single2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Type3 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Weight3 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Single3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Density As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents K0 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents K1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents K2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents K3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents K4 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents SPDepth As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents PHI As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn

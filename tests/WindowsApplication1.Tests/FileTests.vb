@@ -256,7 +256,7 @@ Public Class FileTests
     <InlineData(True)>
     Public Sub ExportWritesTheShownResultsGridToAWorkbook(design As Boolean)
         RunBehindTheCheck(design)
-        Click(form.Button3, PathOf("results.xlsx"), DialogResult.Cancel)
+        Click(form.btnExport, PathOf("results.xlsx"), DialogResult.Cancel)
         Assert.Equal({"Report has been written successfully. Do you want to open it?"}, TakeMessages())
         Dim grid As DataGridView = If(design, form.dgvDesignResults, form.dgvResults)
         Using book As New XLWorkbook(PathOf("results.xlsx"))
