@@ -26,18 +26,18 @@ Module mdlAnalysis
         Dim SigmaZg(200, 20), SigmaXg(200, 20), SigmaYg(200, 20), SigmaZ(200, 20), SigmaX(200, 20), SigmaY(200, 20) As Single
         Dim sx, sy, sz, txy, txz, tyz, C1, C2, C3, theta, K1, K2 As Double
         Dim stressX, stressY, stressZ As Double
-        Dim Yoldpoint(20) As Double
-        Dim ZeroMoosId(20) As Integer
+        Dim phi(20) As Double
+        Dim pointLayer(20) As Integer
 
         Dim iterationNumber As Byte
-        Dim UnitType As String
-        Dim nomodulus(20), ThickNess(20), Xele(20) As Double
+        Dim modelName As String
+        Dim k0Param(20), density(20), stressPointDepth(20) As Double
         Dim k1Param(20), k2Param(20), k3Param(20), k4Param(20) As Double
-        Dim Yesno(20) As Boolean
-        Dim tol(20) As Byte
+        Dim isNonlinear(20) As Boolean
+        Dim modelType(20) As Byte
 
-        Dim norm1, norm2, norm3, eq, Yes2, eleModulus(100, 20) As Double
-        Dim sig1mod, SFifTHearu As Double
+        Dim norm1, norm2, norm3, bulkStress, deviatorStress, eleModulus(100, 20) As Double
+        Dim octShearStress, confiningStress As Double
         Dim ThickNess1(20), SigmaZ1(20), geoStress(20) As Double
 
         frmMain.TSSLabel.Text = "Design Started..."
@@ -167,41 +167,41 @@ Module mdlAnalysis
 
             End If
 
-            Yesno(i + 1) = frmMain.dgvLayers.Rows(i).Cells(4).Value
-            UnitType = frmMain.dgvLayers.Rows(i).Cells(5).Value
+            isNonlinear(i + 1) = frmMain.dgvLayers.Rows(i).Cells(4).Value
+            modelName = frmMain.dgvLayers.Rows(i).Cells(5).Value
 
-            ' A type name that matches none of these leaves tol at 0. No model then changes that
+            ' A type name that matches none of these leaves modelType at 0. No model then changes that
             ' layer's modulus, so it stays fixed and always passes the convergence test.
-            If UnitType = "K-Teta" Then
+            If modelName = "K-Teta" Then
 
-                tol(i + 1) = 1
+                modelType(i + 1) = 1
 
-            ElseIf UnitType = "Uzan" Then
+            ElseIf modelName = "Uzan" Then
 
-                tol(i + 1) = 2
+                modelType(i + 1) = 2
 
-            ElseIf UnitType = "Universal" Then
+            ElseIf modelName = "Universal" Then
 
-                tol(i + 1) = 3
+                modelType(i + 1) = 3
 
-            ElseIf UnitType = "MEPDG" Then
+            ElseIf modelName = "MEPDG" Then
 
-                tol(i + 1) = 4
-
-
-            ElseIf UnitType = "Bilinear" Then
-
-                tol(i + 1) = 5
+                modelType(i + 1) = 4
 
 
-            ElseIf UnitType = "NCHRP 1-28" Then
+            ElseIf modelName = "Bilinear" Then
 
-                tol(i + 1) = 6
+                modelType(i + 1) = 5
 
 
-            ElseIf UnitType = "Semi-log" Then
+            ElseIf modelName = "NCHRP 1-28" Then
 
-                tol(i + 1) = 7
+                modelType(i + 1) = 6
+
+
+            ElseIf modelName = "Semi-log" Then
+
+                modelType(i + 1) = 7
 
             End If
 
@@ -209,15 +209,15 @@ Module mdlAnalysis
 
                 ' In SI the cell 6 value is divided by 1000, so 22 becomes 0.022. Other units use
                 ' it as entered.
-                ThickNess(i + 1) = frmMain.dgvLayers.Rows(i).Cells(6).Value / 1000
+                density(i + 1) = frmMain.dgvLayers.Rows(i).Cells(6).Value / 1000
 
             ElseIf frmMain.rbEMPERICAL.Checked = True Then
 
-                ThickNess(i + 1) = frmMain.dgvLayers.Rows(i).Cells(6).Value
+                density(i + 1) = frmMain.dgvLayers.Rows(i).Cells(6).Value
 
             End If
 
-            nomodulus(i + 1) = frmMain.dgvLayers.Rows(i).Cells(7).Value
+            k0Param(i + 1) = frmMain.dgvLayers.Rows(i).Cells(7).Value
             k1Param(i + 1) = frmMain.dgvLayers.Rows(i).Cells(8).Value
 
             k2Param(i + 1) = frmMain.dgvLayers.Rows(i).Cells(9).Value
@@ -226,9 +226,9 @@ Module mdlAnalysis
 
             k4Param(i + 1) = frmMain.dgvLayers.Rows(i).Cells(11).Value
 
-            Xele(i + 1) = frmMain.dgvLayers.Rows(i).Cells(12).Value
+            stressPointDepth(i + 1) = frmMain.dgvLayers.Rows(i).Cells(12).Value
 
-            Yoldpoint(i + 1) = frmMain.dgvLayers.Rows(i).Cells(13).Value
+            phi(i + 1) = frmMain.dgvLayers.Rows(i).Cells(13).Value
 
         Next
 
@@ -237,22 +237,22 @@ Module mdlAnalysis
             ' there. The last TH is 0, so neither grows past the top of the bottom layer.
             ThickNess1(i) = ThickNess1(i - 1) + objLESA.TH(i)
 
-            geoStress(i) = geoStress(i - 1) + objLESA.TH(i) * ThickNess(i)
+            geoStress(i) = geoStress(i - 1) + objLESA.TH(i) * density(i)
 
             ' A ticked Boolean converts to -1 in VB, so this picks the layers flagged nonlinear.
-            ' Each one gets exactly one evaluation point, counted by NXY, and ZeroMoosId maps that
+            ' Each one gets exactly one evaluation point, counted by NXY, and pointLayer maps that
             ' point back to its layer.
-            If Yesno(i) = 1 Or Yesno(i) = -1 Then
+            If isNonlinear(i) = 1 Or isNonlinear(i) = -1 Then
 
                 objLESA.NXY = objLESA.NXY + 1
 
-                objLESA.Z(objLESA.NXY) = Xele(i)
+                objLESA.Z(objLESA.NXY) = stressPointDepth(i)
 
                 ' Vertical geostatic stress at the evaluation depth is the weight of the part of
                 ' this layer above the point plus geoStress of all layers above. Example: TH 100
-                ' then 200, weights 0.022 and 0.020. A point at Xele 150 in layer 2 gives 0.020 ×
+                ' then 200, weights 0.022 and 0.020. A point at stressPointDepth 150 in layer 2 gives 0.020 ×
                 ' |150 − 100| + 2.2 = 3.2.
-                SigmaZ1(objLESA.NXY) = ThickNess(i) * System.Math.Abs(Xele(i) - ThickNess1(i - 1)) + geoStress(i - 1)
+                SigmaZ1(objLESA.NXY) = density(i) * System.Math.Abs(stressPointDepth(i) - ThickNess1(i - 1)) + geoStress(i - 1)
 
                 If frmMain.cmbAxleType.Text = "Single" And frmMain.cmbTireType.Text = "Single" Then
 
@@ -270,7 +270,7 @@ Module mdlAnalysis
 
                 End If
 
-                ZeroMoosId(objLESA.NXY) = i
+                pointLayer(objLESA.NXY) = i
             End If
 
         Next
@@ -295,22 +295,22 @@ Module mdlAnalysis
 
                 ' This is the modulus fed into the current pass. It is needed later as the base
                 ' for relaxation, for the convergence test and for the report.
-                eleModulus(iterationNumber, ZeroMoosId(i)) = objLESA.E(ZeroMoosId(i))
+                eleModulus(iterationNumber, pointLayer(i)) = objLESA.E(pointLayer(i))
 
                 ' Load stress minus geostatic stress, later negated. The stress used is therefore
                 ' geostatic plus the sign-flipped load stress, matching the sign flip in the
                 ' results grid.
                 norm1 = objLESA.Zstress(i, i) - SigmaZ1(i)
 
-                ' The horizontal geostatic stress is the vertical one times nomodulus of that
+                ' The horizontal geostatic stress is the vertical one times k0Param of that
                 ' layer, used for both X and Y.
-                norm2 = objLESA.Xstress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
+                norm2 = objLESA.Xstress(i, i) - SigmaZ1(i) * k0Param(pointLayer(i))
 
-                norm3 = objLESA.Ystress(i, i) - SigmaZ1(i) * nomodulus(ZeroMoosId(i))
+                norm3 = objLESA.Ystress(i, i) - SigmaZ1(i) * k0Param(pointLayer(i))
 
-                SigmaZg(iterationNumber, ZeroMoosId(i)) = SigmaZ1(i)
-                SigmaXg(iterationNumber, ZeroMoosId(i)) = SigmaZ1(i) * nomodulus(ZeroMoosId(i))
-                SigmaYg(iterationNumber, ZeroMoosId(i)) = SigmaZ1(i) * nomodulus(ZeroMoosId(i))
+                SigmaZg(iterationNumber, pointLayer(i)) = SigmaZ1(i)
+                SigmaXg(iterationNumber, pointLayer(i)) = SigmaZ1(i) * k0Param(pointLayer(i))
+                SigmaYg(iterationNumber, pointLayer(i)) = SigmaZ1(i) * k0Param(pointLayer(i))
 
                 stressX = -norm2
 
@@ -369,86 +369,86 @@ Module mdlAnalysis
 
                     Case 3
                         ' Method 3 replaces a tensile horizontal stress with stressZ × tan²(45° −
-                        ' φ/2), the Rankine active ratio, with Yoldpoint read as φ in degrees.
+                        ' φ/2), the Rankine active ratio, with phi in degrees.
                         ' Example: φ = 30° gives tan²(30°) = 1/3, so stressZ 90 gives 30. Absolute
                         ' values then keep every stress non-negative.
-                        If stressY < 0 Then stressY = stressZ * (System.Math.Tan(0.7853975 - Yoldpoint(ZeroMoosId(i)) * 0.017453278 / 2) ^ 2)
-                        If stressX < 0 Then stressX = stressZ * (System.Math.Tan(0.7853975 - Yoldpoint(ZeroMoosId(i)) * 0.017453278 / 2) ^ 2)
+                        If stressY < 0 Then stressY = stressZ * (System.Math.Tan(0.7853975 - phi(pointLayer(i)) * 0.017453278 / 2) ^ 2)
+                        If stressX < 0 Then stressX = stressZ * (System.Math.Tan(0.7853975 - phi(pointLayer(i)) * 0.017453278 / 2) ^ 2)
                         stressX = Math.Abs(stressX)
                         stressY = Math.Abs(stressY)
                         stressZ = Math.Abs(stressZ)
                 End Select
 
-                SigmaZ(iterationNumber, ZeroMoosId(i)) = stressZ
-                SigmaX(iterationNumber, ZeroMoosId(i)) = stressX
-                SigmaY(iterationNumber, ZeroMoosId(i)) = stressY
+                SigmaZ(iterationNumber, pointLayer(i)) = stressZ
+                SigmaX(iterationNumber, pointLayer(i)) = stressX
+                SigmaY(iterationNumber, pointLayer(i)) = stressY
 
-                If tol(ZeroMoosId(i)) = 1 Then
+                If modelType(pointLayer(i)) = 1 Then
 
-                    eq = stressX + stressY + stressZ
+                    bulkStress = stressX + stressY + stressZ
 
                     ' K-Theta: E = k1 × (θ / p0)^k2, with θ the sum of the three stresses. This
                     ' model has no p0 factor in front. Example: θ 300, p0 100, k1 5000, k2 0.5
                     ' gives 5000 × √3 ≈ 8660.
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * (eq / p0) ^ k2Param(ZeroMoosId(i))
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * (bulkStress / p0) ^ k2Param(pointLayer(i))
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 2 Then
+                If modelType(pointLayer(i)) = 2 Then
 
-                    eq = stressX + stressY + stressZ
+                    bulkStress = stressX + stressY + stressZ
 
-                    ' Yes2 is the largest-magnitude stress minus the mean of the other two, taken
+                    ' deviatorStress is the largest-magnitude stress minus the mean of the other two, taken
                     ' as a magnitude.
-                    Yes2 = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
+                    deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
 
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * p0 * (eq / p0) ^ k2Param(ZeroMoosId(i)) * (Yes2 / p0) ^ k3Param(ZeroMoosId(i))
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (bulkStress / p0) ^ k2Param(pointLayer(i)) * (deviatorStress / p0) ^ k3Param(pointLayer(i))
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 3 Then
+                If modelType(pointLayer(i)) = 3 Then
 
-                    eq = stressX + stressY + stressZ
+                    bulkStress = stressX + stressY + stressZ
 
-                    ' sig1mod is the octahedral shear stress, one third of the root of the summed
+                    ' octShearStress is the octahedral shear stress, one third of the root of the summed
                     ' squared differences. Example: 300, 100, 100 gives √80000 / 3 ≈ 94.3.
-                    sig1mod = Math.Sqrt((stressX - stressY) ^ 2 + (stressX - stressZ) ^ 2 + (stressY - stressZ) ^ 2) / 3
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * p0 * (eq / p0) ^ k2Param(ZeroMoosId(i)) * (sig1mod / p0) ^ k3Param(ZeroMoosId(i))
+                    octShearStress = Math.Sqrt((stressX - stressY) ^ 2 + (stressX - stressZ) ^ 2 + (stressY - stressZ) ^ 2) / 3
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (bulkStress / p0) ^ k2Param(pointLayer(i)) * (octShearStress / p0) ^ k3Param(pointLayer(i))
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 4 Then
+                If modelType(pointLayer(i)) = 4 Then
 
-                    eq = stressX + stressY + stressZ
+                    bulkStress = stressX + stressY + stressZ
 
-                    sig1mod = Math.Sqrt((stressX - stressY) ^ 2 + (stressX - stressZ) ^ 2 + (stressY - stressZ) ^ 2) / 3
+                    octShearStress = Math.Sqrt((stressX - stressY) ^ 2 + (stressX - stressZ) ^ 2 + (stressY - stressZ) ^ 2) / 3
                     ' The + 1 keeps the shear term's base at least 1, so zero shear leaves a
                     ' factor of 1 instead of 0.
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * p0 * (eq / p0) ^ k2Param(ZeroMoosId(i)) * (sig1mod / p0 + 1) ^ k3Param(ZeroMoosId(i))
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (bulkStress / p0) ^ k2Param(pointLayer(i)) * (octShearStress / p0 + 1) ^ k3Param(pointLayer(i))
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 5 Then
+                If modelType(pointLayer(i)) = 5 Then
 
-                    Yes2 = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
+                    deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
 
 
-                    ' k2 is the breakpoint in Yes2, k3 the slope below it and k4 the slope above
+                    ' k2 is the breakpoint in deviatorStress, k3 the slope below it and k4 the slope above
                     ' it. Both branches equal k1 at the breakpoint. Example: k1 50000, k2 30, k3
-                    ' 1000, k4 200 gives 70000 at Yes2 10 and 48000 at Yes2 40.
-                    If Yes2 <= k2Param(ZeroMoosId(i)) Then
+                    ' 1000, k4 200 gives 70000 at deviatorStress 10 and 48000 at deviatorStress 40.
+                    If deviatorStress <= k2Param(pointLayer(i)) Then
 
-                        objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) + k3Param(ZeroMoosId(i)) * (k2Param(ZeroMoosId(i)) - Yes2)
+                        objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) + k3Param(pointLayer(i)) * (k2Param(pointLayer(i)) - deviatorStress)
 
-                    ElseIf Yes2 > k2Param(ZeroMoosId(i)) Then
+                    ElseIf deviatorStress > k2Param(pointLayer(i)) Then
 
-                        objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) - k4Param(ZeroMoosId(i)) * (Yes2 - k2Param(ZeroMoosId(i)))
+                        objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) - k4Param(pointLayer(i)) * (deviatorStress - k2Param(pointLayer(i)))
 
                     End If
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 6 Then
+                If modelType(pointLayer(i)) = 6 Then
 
                     If Numbernonlinear <> 3 Then
 
@@ -460,15 +460,15 @@ Module mdlAnalysis
 
                     End If
 
-                    SFifTHearu = 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ))
+                    confiningStress = 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ))
 
-                    Yes2 = Math.Abs(maxstress(stressX, stressY, stressZ) - SFifTHearu)
+                    deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - confiningStress)
 
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * p0 * (SFifTHearu / p0) ^ k2Param(ZeroMoosId(i)) * (Yes2 / p0) ^ k3Param(ZeroMoosId(i))
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (confiningStress / p0) ^ k2Param(pointLayer(i)) * (deviatorStress / p0) ^ k3Param(pointLayer(i))
 
                 End If
 
-                If tol(ZeroMoosId(i)) = 7 Then
+                If modelType(pointLayer(i)) = 7 Then
 
                     If Numbernonlinear <> 3 Then
 
@@ -477,28 +477,28 @@ Module mdlAnalysis
                         Exit Sub
                     End If
 
-                    SFifTHearu = 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ))
+                    confiningStress = 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ))
 
-                    Yes2 = Math.Abs(maxstress(stressX, stressY, stressZ) - SFifTHearu)
+                    deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - confiningStress)
 
 
-                    objLESA.E(ZeroMoosId(i)) = k1Param(ZeroMoosId(i)) * p0 * k2Param(ZeroMoosId(i)) ^ (SFifTHearu / p0) * k3Param(ZeroMoosId(i)) ^ (Yes2 / p0)
+                    objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * k2Param(pointLayer(i)) ^ (confiningStress / p0) * k3Param(pointLayer(i)) ^ (deviatorStress / p0)
 
                 End If
 
-                ' Method 2 floors the modulus at Yoldpoint. NaN is tested separately because any
+                ' Method 2 floors the modulus at phi. NaN is tested separately because any
                 ' comparison with NaN is False. A negative bulk stress raised to a fractional
                 ' power gives NaN, and methods 1 and 3 leave that NaN in place.
-                If Numbernonlinear = 2 And (objLESA.E(ZeroMoosId(i)) < Yoldpoint(ZeroMoosId(i)) Or Double.IsNaN(objLESA.E(ZeroMoosId(i)))) Then
-                    objLESA.E(ZeroMoosId(i)) = Yoldpoint(ZeroMoosId(i))
+                If Numbernonlinear = 2 And (objLESA.E(pointLayer(i)) < phi(pointLayer(i)) Or Double.IsNaN(objLESA.E(pointLayer(i)))) Then
+                    objLESA.E(pointLayer(i)) = phi(pointLayer(i))
                 End If
 
                 ' Under-relaxation: new E = E used this pass + (model E − E used this pass) × RF.
                 ' Example: 100 → model 200 with RF 0.5 gives 150. RF 1 takes the model value
                 ' outright.
-                objLESA.E(ZeroMoosId(i)) = eleModulus(iterationNumber, ZeroMoosId(i)) + (objLESA.E(ZeroMoosId(i)) - eleModulus(iterationNumber, ZeroMoosId(i))) * System.Convert.ToDouble(frmMain.txtRF.Value)
+                objLESA.E(pointLayer(i)) = eleModulus(iterationNumber, pointLayer(i)) + (objLESA.E(pointLayer(i)) - eleModulus(iterationNumber, pointLayer(i))) * System.Convert.ToDouble(frmMain.txtRF.Value)
 
-                frmMain.dgvLayers.Rows(ZeroMoosId(i) - 1).Cells(1).Value = Format(CSng(objLESA.E(ZeroMoosId(i))), "0.0")
+                frmMain.dgvLayers.Rows(pointLayer(i) - 1).Cells(1).Value = Format(CSng(objLESA.E(pointLayer(i))), "0.0")
 
             Next
 
@@ -508,15 +508,15 @@ Module mdlAnalysis
             If iterationNumber > CInt(frmMain.udMNOI.Text) Then
 
             Else
-                For lase = 1 To objLESA.NXY
+                For pointNo = 1 To objLESA.NXY
 
                     ' A point counts as converged when its modulus changed by no more than udTFNA
                     ' × new E. Example: tolerance 0.01 and E 150 allow a change of 1.5. Any single
-                    ' point above that starts another pass through pooy.
-                    If Math.Abs(objLESA.E(ZeroMoosId(lase)) - eleModulus(iterationNumber, ZeroMoosId(lase))) > frmMain.udTFNA.Text * objLESA.E(ZeroMoosId(lase)) Then
+                    ' point above that starts another pass through NextIteration.
+                    If Math.Abs(objLESA.E(pointLayer(pointNo)) - eleModulus(iterationNumber, pointLayer(pointNo))) > frmMain.udTFNA.Text * objLESA.E(pointLayer(pointNo)) Then
 
                         iterationNumber = iterationNumber + 1
-                        GoTo pooy
+                        GoTo NextIteration
 
                     End If
 
@@ -526,9 +526,9 @@ Module mdlAnalysis
 
             Exit Do
 
-' The label sits just before Loop, so GoTo pooy starts another pass, while falling through to Exit
+' The label sits just before Loop, so GoTo NextIteration starts another pass, while falling through to Exit
 ' Do ends the iteration.
-pooy:
+NextIteration:
         Loop
 
         ' File number 1 overwrites NonlinearModulus.txt in the startup folder on every run. Only
@@ -537,7 +537,7 @@ pooy:
 
         For i = 1 To objLESA.NEL
 
-            If Yesno(i) <> -1 Then
+            If isNonlinear(i) <> -1 Then
 
                 Continue For
 
@@ -580,16 +580,16 @@ pooy:
         PrintLine(1, "Final Moduli")
         PrintLine(1, "---------------------------------------------------------------------------------------")
 
-        For rhfMain = 1 To objLESA.NEL
+        For layerNo = 1 To objLESA.NEL
 
-            If Yesno(rhfMain) <> -1 Then
+            If isNonlinear(layerNo) <> -1 Then
 
-                GoTo roh
+                GoTo NextLayer
             End If
 
-            PrintLine(1, "Convergenced Modulus For layer " & rhfMain & ": " & Format(objLESA.E(rhfMain), "0.0"))
+            PrintLine(1, "Convergenced Modulus For layer " & layerNo & ": " & Format(objLESA.E(layerNo), "0.0"))
 
-roh:
+NextLayer:
 
         Next
 
