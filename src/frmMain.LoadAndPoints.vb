@@ -6,7 +6,6 @@ Partial Public Class frmMain
     ''' failure shows a message and skips the remaining setup steps.
     ''' </summary>
     Private Sub frmmain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim x As Byte
         Try
             Dim filepath As String
             ' The key file must sit in the executable's folder, because the path is built from
@@ -30,7 +29,7 @@ Partial Public Class frmMain
             ' Runs after the layer list is built, so it sees the grids as set up above.
             UpdateStressPoints()
         Catch ex As Exception
-            x = MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "NonPAS")
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "NonPAS")
         Finally
             ' Releases file number 1 whether or not the open or read succeeded.
             FileClose(1)

@@ -236,8 +236,7 @@ Module mdlButton
             Exit Sub
 
         Catch ex As Exception
-            Dim temp As Byte
-            temp = MsgBox(Err.Description,
+            MsgBox(Err.Description,
                     vbOKOnly + vbExclamation,
                     Title:="NonPAS")
         Finally
@@ -311,8 +310,7 @@ Module mdlButton
                     ' cells 0 through 12, while the write below covers every column. A cell that
                     ' was never filled compares equal to "" here, so it counts as blank.
                     If CStr(frmMain.dgvLayers.Rows(i).Cells(j).Value) = "" Then
-                        Dim temp As Byte
-                        temp = MsgBox("Some Data related to Layer Specification are invalid. Enter a valid or zero value and try again.",
+                        MsgBox("Some Data related to Layer Specification are invalid. Enter a valid or zero value and try again.",
                                       vbOKOnly + vbExclamation, Title:="PANA 1.00")
                         ' Exit Sub still runs Finally, which closes and deletes the partial file.
                         Exit Sub
@@ -358,8 +356,7 @@ Module mdlButton
                     ' XY and Z points are both checked before either count is written. The check
                     ' stops at txtNXY.Value rows, the same bound the write uses.
                     If CStr(frmMain.dgvXYpoints.Rows(i).Cells(j).Value) = "" Then
-                        Dim temp As Byte
-                        temp = MsgBox("Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.",
+                        MsgBox("Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.",
                                       vbOKOnly + vbExclamation, Title:="PANA 1.00")
                         Exit Sub
                     End If
@@ -370,8 +367,7 @@ Module mdlButton
                 'Error check before moving to the checking
                 For j = 0 To frmMain.dgvZpoints.ColumnCount - 1
                     If CStr(frmMain.dgvZpoints.Rows(i).Cells(j).Value) = "" Then
-                        Dim temp As Byte
-                        temp = MsgBox("Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.",
+                        MsgBox("Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.",
                                       vbOKOnly + vbExclamation, Title:="PANA 1.00")
                         Exit Sub
                     End If
@@ -403,8 +399,7 @@ Module mdlButton
                         ' Damage points and models are both checked before their counts are
                         ' written. An empty grid skips its check.
                         If CStr(frmMain.dgvDXY.Rows(i).Cells(j).Value) = "" Then
-                            Dim temp As Byte
-                            temp = MsgBox("Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.",
+                            MsgBox("Some data related to Points Coordinate in XY direction are invalid. Enter a valid value and try again.",
                                           vbOKOnly + vbExclamation, Title:="PANA 1.00")
                             Exit Sub
                         End If
@@ -420,8 +415,7 @@ Module mdlButton
                 For i = 0 To frmMain.dgvDModel.RowCount - 1
                     For j = 0 To frmMain.dgvDModel.ColumnCount - 1
                         If CStr(frmMain.dgvDModel.Rows(i).Cells(j).Value) = "" Then
-                            Dim temp As Byte
-                            temp = MsgBox("Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.",
+                            MsgBox("Some data related to Points Coordinate in Z direction are invalid. Enter a valid value and try again.",
                                        vbOKOnly + vbExclamation, Title:="PANA 1.00")
                             Exit Sub
                         End If
@@ -468,8 +462,7 @@ Module mdlButton
             Exit Sub
 
         Catch ex As Exception
-            Dim temp As Byte
-            temp = MsgBox(Err.Description,
+            MsgBox(Err.Description,
                     vbOKOnly + vbExclamation,
                     Title:="NonPAS")
         Finally
@@ -778,8 +771,7 @@ Module mdlButton
             Exit Sub
 
         Catch ex As Exception
-            Dim temp As Byte
-            temp = MsgBox(Err.Description,
+            MsgBox(Err.Description,
                       vbOKOnly + vbExclamation,
                       Title:="NonPAS")
         Finally
@@ -993,8 +985,7 @@ Module mdlButton
             Exit Sub
 
         Catch ex As Exception
-            Dim temp As Byte
-            temp = MsgBox(Err.Description,
+            MsgBox(Err.Description,
                    vbOKOnly + vbExclamation,
                    Title:="NonPAS")
         Finally

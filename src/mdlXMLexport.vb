@@ -1,4 +1,3 @@
-Imports System.IO
 Imports ClosedXML.Excel
 
 Module mdlXMLexport
@@ -10,7 +9,6 @@ Module mdlXMLexport
     Public Sub ExportDGW()
         frmMain.Cursor = Cursors.WaitCursor
         Try
-            Dim savePath As String
             Dim answer As Byte
             Dim SaveDlg As New SaveFileDialog With
             {
@@ -24,7 +22,6 @@ Module mdlXMLexport
             ' And does not short-circuit, so ShowDialog always runs. CheckFileExists is left at
             ' its False default, so the export proceeds only when the dialog returns OK.
             If Not SaveDlg.CheckFileExists And SaveDlg.ShowDialog() = DialogResult.OK Then
-                savePath = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, SaveDlg.FileName)
                 Using wb As New XLWorkbook()
                 Dim i As Integer
                 Dim k As Integer = 0
@@ -77,7 +74,6 @@ Module mdlXMLexport
     Public Sub ExportMEDesign()
         frmMain.Cursor = Cursors.WaitCursor
         Try
-            Dim savePath As String
             Dim answer As Byte
             Dim SaveDlg As New SaveFileDialog With
             {
@@ -89,7 +85,6 @@ Module mdlXMLexport
                 .FileName = "Design Results"
             }
             If Not SaveDlg.CheckFileExists And SaveDlg.ShowDialog() = DialogResult.OK Then
-                savePath = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, SaveDlg.FileName)
                 Using wb As New XLWorkbook()
                 Dim i As Integer
                 Dim k As Integer = 0
