@@ -1,27 +1,27 @@
 Public Module mdlMEDesign
     Public Sub Design() 'This is the main code
-        Dim Vv(20) As Double, PISON(20) As Double, Tan(20) As Double
-        Dim Es(100, 20) As Double, Esig(200, 20) As Single, Espre(200, 20) As Single
-        Dim T4 As Integer
+        Dim Vv(20) As Double, PISON(20) As Double, phi(20) As Double
+        Dim eleModulus(100, 20) As Double, SigmaZg(200, 20) As Single, SigmaX(200, 20) As Single
+        Dim kloop As Integer
         Dim S2 As Double
-        Dim J As Integer, TIP As Byte, FE(20) As Double
-        Dim P1(2) As Double, K(20) As Double
-        Dim Espred(200, 20) As Single, Esigd(200, 20) As Single, Esd(100, 20) As Double
-        Dim ws As String, O1 As Double, O2 As Double
+        Dim J As Integer, Numbernonlinear As Byte, k0Param(20) As Double
+        Dim P1(2) As Double, density(20) As Double
+        Dim SigmaYg(200, 20) As Single, SigmaXg(200, 20) As Single, Esd(100, 20) As Double
+        Dim FileNamePath As String, O1 As Double, O2 As Double
         Dim LESA As ClassLESA
-        Dim M As Byte, Sigma3 As Double
+        Dim iterationNumber As Byte, Sigma3 As Double
         Dim stress1 As Double, stress3 As Double, stress2 As Double
-        Dim md23 As Double, md31 As Double, md12 As Double
-        Dim v1 As Double, v2 As Double, t1 As Double, t2 As Double, t3 As Double
-        Dim theta As Double
-        Dim NR As Double, T As Double, l As Integer, cos3 As Double
-        Dim HPT(20) As Double, HPTB(20) As Double, HGT(20) As Double, HPTST(20) As Double
-        Dim UZ(20) As Double, Granl(20) As Double, S As Double
-        Dim FINISH(20) As Boolean
-        Dim LL As String, VISCO(20) As Byte
-        Dim DZ(20) As Integer
-        Dim p01(20) As Double, p02(20) As Double, p03(20) As Double, Espre3(200, 20) As Single, Espre4(200, 20) As Single, E0(20) As Double
-        Dim MaxEpre As Double, McEpre As Double, Ppc As Double, EE As Double
+        Dim C1 As Double, C2 As Double, tyz As Double
+        Dim txy As Double, txz As Double, t1 As Double, t2 As Double, t3 As Double
+        Dim C3 As Double
+        Dim NR As Double, T As Double, l As Integer, theta As Double
+        Dim k1Param(20) As Double, k2Param(20) As Double, k3Param(20) As Double, k4Param(20) As Double
+        Dim stressPointDepth(20) As Double, Granl(20) As Double, S As Double
+        Dim isNonlinear(20) As Boolean
+        Dim modelName As String, modelType(20) As Byte
+        Dim pointLayer(20) As Integer
+        Dim ThickNess1(20) As Double, geoStress(20) As Double, SigmaZ1(20) As Double, SigmaZ(200, 20) As Single, SigmaY(200, 20) As Single, E0(20) As Double
+        Dim MaxEpre As Double, octShearStress As Double, Ppc As Double, EE As Double
         Dim MaxEpri As Double, MaxXstrain As Double, MaxvertStrain As Double, MaxvertStress As Double
         Dim J2 As Integer
 
@@ -29,13 +29,13 @@ Public Module mdlMEDesign
         Application.DoEvents()
         l = 0
         E0(0) = 0
-        p01(0) = 0
-        p02(0) = 0
-        p03(0) = 0
+        ThickNess1(0) = 0
+        geoStress(0) = 0
+        SigmaZ1(0) = 0
         LESA = New ClassLESA
         LESA.RegCode = "A123-B345-C567-D789"
 
-        TIP = frmMain.udNonlinearMethod.Value
+        Numbernonlinear = frmMain.udNonlinearMethod.Value
 
 
         '--------------------------------------------------------------------------'
@@ -123,52 +123,52 @@ Public Module mdlMEDesign
             ' The bottom layer's thickness is forced to 0 whatever the grid holds, so cumulative
             ' depths stop at the top of that layer.
             If J = LESA.NEL - 1 Then LESA.TH(J + 1) = 0
-            FINISH(J + 1) = CBool(frmMain.dgvLayers.Rows(J).Cells(4).Value)
-            LL = CStr(frmMain.dgvLayers.Rows(J).Cells(5).Value)
-            Select Case LL
+            isNonlinear(J + 1) = CBool(frmMain.dgvLayers.Rows(J).Cells(4).Value)
+            modelName = CStr(frmMain.dgvLayers.Rows(J).Cells(5).Value)
+            Select Case modelName
                 Case "K-Teta"
-                    VISCO(J + 1) = 1
+                    modelType(J + 1) = 1
                 Case "Uzan"
-                    VISCO(J + 1) = 2
+                    modelType(J + 1) = 2
                 Case "Universal"
-                    VISCO(J + 1) = 3
+                    modelType(J + 1) = 3
                 Case "MEPDG"
-                    VISCO(J + 1) = 4
+                    modelType(J + 1) = 4
                 Case "Bilinear"
-                    VISCO(J + 1) = 5
+                    modelType(J + 1) = 5
                 Case "NCHRP 1-28"
-                    VISCO(J + 1) = 6
+                    modelType(J + 1) = 6
                 Case "Semi-log"
-                    VISCO(J + 1) = 7
+                    modelType(J + 1) = 7
             End Select
             If frmMain.rbSI.Checked = True Then
                 ' SI unit weights are scaled by 1/1000 before overburden is built. Imperial values
                 ' are used as entered.
-                K(J + 1) = CDbl(frmMain.dgvLayers.Rows(J).Cells(6).Value) / 1000
+                density(J + 1) = CDbl(frmMain.dgvLayers.Rows(J).Cells(6).Value) / 1000
             ElseIf frmMain.rbEMPERICAL.Checked = True Then
-                K(J + 1) = frmMain.dgvLayers.Rows(J).Cells(6).Value
+                density(J + 1) = frmMain.dgvLayers.Rows(J).Cells(6).Value
             End If
-            FE(J + 1) = frmMain.dgvLayers.Rows(J).Cells(7).Value
-            HPT(J + 1) = frmMain.dgvLayers.Rows(J).Cells(8).Value
-            HPTB(J + 1) = frmMain.dgvLayers.Rows(J).Cells(9).Value
-            HGT(J + 1) = frmMain.dgvLayers.Rows(J).Cells(10).Value
-            HPTST(J + 1) = frmMain.dgvLayers.Rows(J).Cells(11).Value
-            UZ(J + 1) = frmMain.dgvLayers.Rows(J).Cells(12).Value
-            Tan(J + 1) = frmMain.dgvLayers.Rows(J).Cells(13).Value
+            k0Param(J + 1) = frmMain.dgvLayers.Rows(J).Cells(7).Value
+            k1Param(J + 1) = frmMain.dgvLayers.Rows(J).Cells(8).Value
+            k2Param(J + 1) = frmMain.dgvLayers.Rows(J).Cells(9).Value
+            k3Param(J + 1) = frmMain.dgvLayers.Rows(J).Cells(10).Value
+            k4Param(J + 1) = frmMain.dgvLayers.Rows(J).Cells(11).Value
+            stressPointDepth(J + 1) = frmMain.dgvLayers.Rows(J).Cells(12).Value
+            phi(J + 1) = frmMain.dgvLayers.Rows(J).Cells(13).Value
         Next J
 
         For J = 1 To LESA.NEL
-            p01(J) = p01(J - 1) + LESA.TH(J)
-            p02(J) = p02(J - 1) + LESA.TH(J) * K(J)
+            ThickNess1(J) = ThickNess1(J - 1) + LESA.TH(J)
+            geoStress(J) = geoStress(J - 1) + LESA.TH(J) * density(J)
             ' CBool True compares numerically as -1, so both values are tested to catch a checked
             ' layer.
-            If FINISH(J) = 1 Or FINISH(J) = -1 Then
+            If isNonlinear(J) = 1 Or isNonlinear(J) = -1 Then
                 LESA.NXY = LESA.NXY + 1
-                LESA.Z(LESA.NXY) = UZ(J)
-                ' Overburden at depth UZ is the weight of the full layers above plus K times the
-                ' distance into this layer. For example, with TH 100 and 200, K 0.02 and 0.018,
-                ' and UZ 150 in layer 2: 2 + 0.018·50 = 2.9.
-                p03(LESA.NXY) = K(J) * Math.Abs(UZ(J) - p01(J - 1)) + p02(J - 1)
+                LESA.Z(LESA.NXY) = stressPointDepth(J)
+                ' Overburden at depth stressPointDepth is the weight of the full layers above plus density times the
+                ' distance into this layer. For example, with TH 100 and 200, density 0.02 and 0.018,
+                ' and stressPointDepth 150 in layer 2: 2 + 0.018·50 = 2.9.
+                SigmaZ1(LESA.NXY) = density(J) * Math.Abs(stressPointDepth(J) - ThickNess1(J - 1)) + geoStress(J - 1)
                 If frmMain.cmbAxleType.Text = "Single" And frmMain.cmbTireType.Text = "Single" Then
                     LESA.XP(LESA.NXY) = P1(1)
                     ' For a single axle with single tires only Y shifts with depth by slope S.
@@ -179,9 +179,9 @@ Public Module mdlMEDesign
                     LESA.XP(LESA.NXY) = P1(1) + S * LESA.Z(LESA.NXY)
                     LESA.YP(LESA.NXY) = P1(2) + S * LESA.Z(LESA.NXY)
                 End If
-                ' DZ maps an evaluation point to its layer. Each flagged layer gets one point at
+                ' pointLayer maps an evaluation point to its layer. Each flagged layer gets one point at
                 ' its own depth, and NZ = NXY, so stress (J, J) is point J at depth J.
-                DZ(LESA.NXY) = J
+                pointLayer(LESA.NXY) = J
             End If
         Next J
         LESA.NZ = LESA.NXY
@@ -190,26 +190,26 @@ Public Module mdlMEDesign
 
         ''--------------------------------------------------------------------------'
         'Nonlinear Iteration Starts Here.................
-        M = 1
-        ws = Application.StartupPath & "/NonlinearModulus.txt"
+        iterationNumber = 1
+        FileNamePath = Application.StartupPath & "/NonlinearModulus.txt"
         Do
 
             LESA.linearAnalysis(LESA.RegCode, LESA.NEL, LESA.NLD, LESA.NXY, LESA.NZ, LESA.E, LESA.V, LESA.TH, LESA.PRES, LESA.RADIUS, LESA.XL, LESA.YL, LESA.XP, LESA.YP, LESA.Z, LESA.UNIT)
 
-            frmMain.TSSLabel.Text = "Nonlinear iteration:" & M
+            frmMain.TSSLabel.Text = "Nonlinear iteration:" & iterationNumber
             Application.DoEvents()
             For J = 1 To LESA.NXY
                 ' Keep the modulus used in this analysis before it is updated. Both the relaxation
                 ' step and the convergence test compare against this value.
-                Es(M, DZ(J)) = LESA.E(DZ(J))
+                eleModulus(iterationNumber, pointLayer(J)) = LESA.E(pointLayer(J))
                 ' Geostatic stress is subtracted here, so after the sign flip below it adds to
-                ' compression. Horizontal overburden is the vertical overburden times FE.
-                O1 = LESA.Zstress(J, J) - p03(J)
-                O2 = LESA.Xstress(J, J) - p03(J) * FE(DZ(J))
-                Sigma3 = LESA.Ystress(J, J) - p03(J) * FE(DZ(J))
-                Esig(M, DZ(J)) = p03(J)
-                Esigd(M, DZ(J)) = p03(J) * FE(DZ(J))
-                Espred(M, DZ(J)) = p03(J) * FE(DZ(J))
+                ' compression. Horizontal overburden is the vertical overburden times k0Param.
+                O1 = LESA.Zstress(J, J) - SigmaZ1(J)
+                O2 = LESA.Xstress(J, J) - SigmaZ1(J) * k0Param(pointLayer(J))
+                Sigma3 = LESA.Ystress(J, J) - SigmaZ1(J) * k0Param(pointLayer(J))
+                SigmaZg(iterationNumber, pointLayer(J)) = SigmaZ1(J)
+                SigmaXg(iterationNumber, pointLayer(J)) = SigmaZ1(J) * k0Param(pointLayer(J))
+                SigmaYg(iterationNumber, pointLayer(J)) = SigmaZ1(J) * k0Param(pointLayer(J))
                 ' Default mapping with no principal-stress solve: stress1 = X, stress2 = Y,
                 ' stress3 = Z. It is kept when all shears are zero or the option is off.
                 stress1 = -O2
@@ -222,38 +222,38 @@ Public Module mdlMEDesign
                         t1 = -O1
                         t2 = -O2
                         t3 = -Sigma3
-                        v1 = -LESA.XYstress(J, J)
-                        v2 = -LESA.XZstress(J, J)
-                        md12 = -LESA.YZstress(J, J)
+                        txy = -LESA.XYstress(J, J)
+                        txz = -LESA.XZstress(J, J)
+                        tyz = -LESA.YZstress(J, J)
 
-                        ' Invariants of the stress tensor: md23 is the first (sum of normals),
-                        ' md31 the second and theta the third. The three principal stresses are
+                        ' Invariants of the stress tensor: C1 is the first (sum of normals),
+                        ' C2 the second and C3 the third. The three principal stresses are
                         ' the roots of the cubic these define, solved below by the trigonometric
                         ' method.
-                        md23 = t2 + t3 + t1
-                        md31 = t2 * t3 + t3 * t1 + t2 * t1 - v1 ^ 2 - v2 ^ 2 - md12 ^ 2
-                        theta = t2 * t3 * t1 - t2 * md12 ^ 2 - t3 * v2 ^ 2 - t1 * v1 ^ 2 + 2 * v1 * md12 * v2
+                        C1 = t2 + t3 + t1
+                        C2 = t2 * t3 + t3 * t1 + t2 * t1 - txy ^ 2 - txz ^ 2 - tyz ^ 2
+                        C3 = t2 * t3 * t1 - t2 * tyz ^ 2 - t3 * txz ^ 2 - t1 * txy ^ 2 + 2 * txy * tyz * txz
 
-                        NR = (3 * md31 - md23 ^ 2) / 9
-                        T = (2 * md23 ^ 3 - 9 * md23 * md31 + 27 * theta) / 54
+                        NR = (3 * C2 - C1 ^ 2) / 9
+                        T = (2 * C1 ^ 3 - 9 * C1 * C2 + 27 * C3) / 54
 
                         ' This needs NR < 0. When all three principal stresses are equal, NR is 0
                         ' and this ratio has no value.
-                        cos3 = Math.Acos(T / Math.Sqrt(-NR ^ 3))
+                        theta = Math.Acos(T / Math.Sqrt(-NR ^ 3))
 
                         ' The k = 0 root is the largest, so stress3 receives the major principal
                         ' stress. This matches the default mapping, where stress3 is the vertical
                         ' stress.
-                        stress3 = 2 * Math.Sqrt(-NR) * Math.Cos(cos3 / 3) + md23 / 3
-                        stress2 = 2 * Math.Sqrt(-NR) * Math.Cos((cos3 + 2 * 3.14159) / 3) + md23 / 3
-                        stress1 = 2 * Math.Sqrt(-NR) * Math.Cos((cos3 + 4 * 3.14159) / 3) + md23 / 3
+                        stress3 = 2 * Math.Sqrt(-NR) * Math.Cos(theta / 3) + C1 / 3
+                        stress2 = 2 * Math.Sqrt(-NR) * Math.Cos((theta + 2 * 3.14159) / 3) + C1 / 3
+                        stress1 = 2 * Math.Sqrt(-NR) * Math.Cos((theta + 4 * 3.14159) / 3) + C1 / 3
                     End If
                 End If
 
 
-                ' Stress modification by TIP. 1 clips tension to zero. 2 leaves the stresses as
+                ' Stress modification by Numbernonlinear. 1 clips tension to zero. 2 leaves the stresses as
                 ' they are. 3 replaces tensile horizontals and then takes magnitudes.
-                Select Case TIP
+                Select Case Numbernonlinear
                     Case 1
                         If stress1 < 0 Then stress1 = 0
                         If stress2 < 0 Then stress2 = 0
@@ -263,64 +263,64 @@ Public Module mdlMEDesign
                         stress2 = stress2
                         stress3 = stress3
                     Case 3
-                        ' Tan is an angle in degrees here. tan²(45° − φ/2) scales stress3 to
+                        ' phi is an angle in degrees here. tan²(45° − φ/2) scales stress3 to
                         ' replace a tensile horizontal stress.
-                        If stress2 < 0 Then stress2 = stress3 * (Math.Tan(0.7853975 - Tan(DZ(J)) * 0.017453278 / 2)) ^ 2
-                        If stress1 < 0 Then stress1 = stress3 * (Math.Tan(0.7853975 - Tan(DZ(J)) * 0.017453278 / 2)) ^ 2
+                        If stress2 < 0 Then stress2 = stress3 * (Math.Tan(0.7853975 - phi(pointLayer(J)) * 0.017453278 / 2)) ^ 2
+                        If stress1 < 0 Then stress1 = stress3 * (Math.Tan(0.7853975 - phi(pointLayer(J)) * 0.017453278 / 2)) ^ 2
                         stress1 = Math.Abs(stress1)
                         stress2 = Math.Abs(stress2)
                         stress3 = Math.Abs(stress3)
                 End Select
 
 
-                Espre3(M, DZ(J)) = stress3
-                Espre(M, DZ(J)) = stress1
-                Espre4(M, DZ(J)) = stress2
-                If VISCO(DZ(J)) = 1 Then
-                    ' K-θ: E = HPT·(θ/Ppc)^HPTB. Unlike the other models, it has no Ppc
+                SigmaZ(iterationNumber, pointLayer(J)) = stress3
+                SigmaX(iterationNumber, pointLayer(J)) = stress1
+                SigmaY(iterationNumber, pointLayer(J)) = stress2
+                If modelType(pointLayer(J)) = 1 Then
+                    ' K-θ: E = k1Param·(θ/Ppc)^k2Param. Unlike the other models, it has no Ppc
                     ' multiplier.
                     MaxEpre = stress1 + stress2 + stress3
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * (MaxEpre / Ppc) ^ HPTB(DZ(J))
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * (MaxEpre / Ppc) ^ k2Param(pointLayer(J))
                 End If
 
-                If VISCO(DZ(J)) = 2 Then
+                If modelType(pointLayer(J)) = 2 Then
                     MaxEpre = stress1 + stress2 + stress3
                     '*******************************************
                     EE = CDbl(Math.Abs(maxstress(stress1, stress2, stress3) - 0.5 * (minstress(stress1, stress2, stress3) + Intstress(stress1, stress2, stress3))))
                     '****************************************
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * Ppc * (MaxEpre / Ppc) ^ HPTB(DZ(J)) * (EE / Ppc) ^ HGT(DZ(J))
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * Ppc * (MaxEpre / Ppc) ^ k2Param(pointLayer(J)) * (EE / Ppc) ^ k3Param(pointLayer(J))
                 End If
 
-                If VISCO(DZ(J)) = 3 Then
+                If modelType(pointLayer(J)) = 3 Then
                     MaxEpre = stress1 + stress2 + stress3
                     ' Octahedral shear stress. For example, stresses 100, 50 and 50 give √5000/3 ≈
                     ' 23.57.
-                    McEpre = Math.Sqrt((stress1 - stress2) ^ 2 + (stress1 - stress3) ^ 2 + (stress2 - stress3) ^ 2) / 3
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * Ppc * (MaxEpre / Ppc) ^ HPTB(DZ(J)) * (McEpre / Ppc) ^ HGT(DZ(J))
+                    octShearStress = Math.Sqrt((stress1 - stress2) ^ 2 + (stress1 - stress3) ^ 2 + (stress2 - stress3) ^ 2) / 3
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * Ppc * (MaxEpre / Ppc) ^ k2Param(pointLayer(J)) * (octShearStress / Ppc) ^ k3Param(pointLayer(J))
                 End If
 
-                If VISCO(DZ(J)) = 4 Then
+                If modelType(pointLayer(J)) = 4 Then
                     MaxEpre = stress1 + stress2 + stress3
-                    McEpre = Math.Sqrt((stress1 - stress2) ^ 2 + (stress1 - stress3) ^ 2 + (stress2 - stress3) ^ 2) / 3
+                    octShearStress = Math.Sqrt((stress1 - stress2) ^ 2 + (stress1 - stress3) ^ 2 + (stress2 - stress3) ^ 2) / 3
                     ' The +1 keeps the base at 1 or more, so zero shear gives a factor of 1.
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * Ppc * (MaxEpre / Ppc) ^ HPTB(DZ(J)) * (McEpre / Ppc + 1) ^ HGT(DZ(J))
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * Ppc * (MaxEpre / Ppc) ^ k2Param(pointLayer(J)) * (octShearStress / Ppc + 1) ^ k3Param(pointLayer(J))
                 End If
 
-                If VISCO(DZ(J)) = 5 Then
+                If modelType(pointLayer(J)) = 5 Then
                     '****************************************
                     EE = CDbl(Math.Abs(maxstress(stress1, stress2, stress3) - 0.5 * (minstress(stress1, stress2, stress3) + Intstress(stress1, stress2, stress3))))
                     '****************************************
-                    If EE <= HPTB(DZ(J)) Then LESA.E(DZ(J)) = HPT(DZ(J)) + HGT(DZ(J)) * (HPTB(DZ(J)) - EE)
-                    ' Bilinear: HPTB is the breakpoint deviator, HGT the slope below it and HPTST
-                    ' the slope above it. For example, HPT 100, HPTB 6, HGT 1000 and EE 4 give 100
+                    If EE <= k2Param(pointLayer(J)) Then LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) + k3Param(pointLayer(J)) * (k2Param(pointLayer(J)) - EE)
+                    ' Bilinear: k2Param is the breakpoint deviator, k3Param the slope below it and k4Param
+                    ' the slope above it. For example, k1Param 100, k2Param 6, k3Param 1000 and EE 4 give 100
                     ' + 1000·2 = 2100.
-                    If EE > HPTB(DZ(J)) Then LESA.E(DZ(J)) = HPT(DZ(J)) - HPTST(DZ(J)) * (EE - HPTB(DZ(J)))
+                    If EE > k2Param(pointLayer(J)) Then LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) - k4Param(pointLayer(J)) * (EE - k2Param(pointLayer(J)))
                 End If
 
-                If VISCO(DZ(J)) = 6 Then
+                If modelType(pointLayer(J)) = 6 Then
                     ' Exiting here skips the log and the design step. Grid moduli already written
                     ' for earlier points in this pass stay changed.
-                    If Not TIP = 3 Then
+                    If Not Numbernonlinear = 3 Then
                         MsgBox("NCHRP 1-28 nonlinear model must be implemented using 3rd method of stress modification. Change stress modification to 3 for this nonlinear method.", MsgBoxStyle.Exclamation, "NonPAS")
                         Exit Sub
                     End If
@@ -330,11 +330,11 @@ Public Module mdlMEDesign
                     '****************************************
                     EE = CDbl(Math.Abs(maxstress(stress1, stress2, stress3) - MaxEpre))
                     '****************************************
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * Ppc * (MaxEpre / Ppc) ^ HPTB(DZ(J)) * (EE / Ppc) ^ HGT(DZ(J))
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * Ppc * (MaxEpre / Ppc) ^ k2Param(pointLayer(J)) * (EE / Ppc) ^ k3Param(pointLayer(J))
                 End If
 
-                If VISCO(DZ(J)) = 7 Then
-                    If Not TIP = 3 Then
+                If modelType(pointLayer(J)) = 7 Then
+                    If Not Numbernonlinear = 3 Then
                         MsgBox("Semi-log nonlinear model must be implemented using 3rd method of stress modification. Change stress modification to 3 for this nonlinear method.", MsgBoxStyle.Exclamation, "NonPAS")
                         Exit Sub
                     End If
@@ -342,26 +342,26 @@ Public Module mdlMEDesign
                     '****************************************
                     EE = CDbl(Math.Abs(maxstress(stress1, stress2, stress3) - MaxEpre))
                     '****************************************
-                    LESA.E(DZ(J)) = HPT(DZ(J)) * Ppc * HPTB(DZ(J)) ^ (MaxEpre / Ppc) * HGT(DZ(J)) ^ (EE / Ppc)
+                    LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) * Ppc * k2Param(pointLayer(J)) ^ (MaxEpre / Ppc) * k3Param(pointLayer(J)) ^ (EE / Ppc)
                 End If
 
-                ' In method 2 the same Tan column also acts as the lower bound for the modulus,
+                ' In method 2 the same phi column also acts as the lower bound for the modulus,
                 ' and it replaces a NaN result.
-                If TIP = 2 And (LESA.E(DZ(J)) < Tan(DZ(J)) Or Double.IsNaN(LESA.E(DZ(J)))) = True Then
-                    LESA.E(DZ(J)) = Tan(DZ(J))
+                If Numbernonlinear = 2 And (LESA.E(pointLayer(J)) < phi(pointLayer(J)) Or Double.IsNaN(LESA.E(pointLayer(J)))) = True Then
+                    LESA.E(pointLayer(J)) = phi(pointLayer(J))
                 End If
 
                 ' Relaxation step: new = old + RF·(computed − old). For example, old 100, computed
                 ' 200 and RF 0.5 give 150. RF 1 takes the computed value outright.
-                LESA.E(DZ(J)) = Es(M, DZ(J)) + (LESA.E(DZ(J)) - Es(M, DZ(J))) * CDbl(frmMain.txtRF.Value)
-                ' Grid rows are 0-based, so layer DZ sits in row DZ − 1. The grid shows the
+                LESA.E(pointLayer(J)) = eleModulus(iterationNumber, pointLayer(J)) + (LESA.E(pointLayer(J)) - eleModulus(iterationNumber, pointLayer(J))) * CDbl(frmMain.txtRF.Value)
+                ' Grid rows are 0-based, so layer pointLayer sits in row pointLayer − 1. The grid shows the
                 ' relaxed modulus after each pass.
-                frmMain.dgvLayers.Rows(DZ(J) - 1).Cells(1).Value = Format(CSng(LESA.E(DZ(J))), "0.0")
+                frmMain.dgvLayers.Rows(pointLayer(J) - 1).Cells(1).Value = Format(CSng(LESA.E(pointLayer(J))), "0.0")
             Next J
-            ' M starts at 1 and the exit test runs after each analysis, so up to udMNOI + 1
-            ' analyses are run. Es, Esig and the other history arrays hold indices up to 100 and
-            ' 200, so M must stay within them.
-            If M > CInt(frmMain.udMNOI.Text) Then
+            ' iterationNumber starts at 1 and the exit test runs after each analysis, so up to udMNOI + 1
+            ' analyses are run. eleModulus, SigmaZg and the other history arrays hold indices up to 100 and
+            ' 200, so iterationNumber must stay within them.
+            If iterationNumber > CInt(frmMain.udMNOI.Text) Then
                 Exit Do
             Else
 
@@ -369,8 +369,8 @@ Public Module mdlMEDesign
                     ' The tolerance is relative to the new modulus. For example, with tolerance
                     ' 0.01 and new E 150, the change must be at most 1.5. One layer outside
                     ' tolerance starts another pass; the loop stops only when every layer passes.
-                    If Math.Abs(LESA.E(DZ(J)) - Es(M, DZ(J))) > CDbl(frmMain.udTFNA.Text) * LESA.E(DZ(J)) Then
-                        M = M + 1
+                    If Math.Abs(LESA.E(pointLayer(J)) - eleModulus(iterationNumber, pointLayer(J))) > CDbl(frmMain.udTFNA.Text) * LESA.E(pointLayer(J)) Then
+                        iterationNumber = iterationNumber + 1
                         GoTo 110
                     End If
                 Next J
@@ -378,25 +378,25 @@ Public Module mdlMEDesign
             End If
 110:    Loop
         ' File number 1 is fixed, and the log is overwritten on each run.
-        FileOpen(1, ws, OpenMode.Output)
+        FileOpen(1, FileNamePath, OpenMode.Output)
         For J = 1 To LESA.NEL
-            ' Only layers whose checkbox is set are logged. Es holds the modulus that each pass
+            ' Only layers whose checkbox is set are logged. eleModulus holds the modulus that each pass
             ' started from.
-            If FINISH(J) <> -1 Then
+            If isNonlinear(J) <> -1 Then
             Else
                 PrintLine(1, "---------------------------------------------------------------------------------------")
                 PrintLine(1, "Layer No.:" & J)
                 PrintLine(1, "---------------------------------------------------------------------------------------")
-                For T4 = 1 To M
-                    PrintLine(1, "Modulus For interation " & T4 & ": " & Format(Es(T4, J), "0.0"))
+                For kloop = 1 To iterationNumber
+                    PrintLine(1, "Modulus For interation " & kloop & ": " & Format(eleModulus(kloop, J), "0.0"))
                     PrintLine(1, "")
-                    PrintLine(1, "Geostatic stress in Z direction: " & Format(Esig(T4, J), "0.0000"))
-                    PrintLine(1, "Geostatic stress in X direction: " & Format(Esigd(T4, J), "0.0000"))
-                    PrintLine(1, "Geostatic stress in Y direction: " & Format(Espred(T4, J), "0.0000"))
-                    PrintLine(1, "Modified stress in Z direction including geostatic stress: " & Format(Espre3(T4, J), "0.0000"))
-                    PrintLine(1, "Modified stress in X direction including geostatic stress: " & Format(Espre(T4, J), "0.0000"))
-                    PrintLine(1, "Modified stress in Y direction including geostatic stress: " & Format(Espre4(T4, J), "0.0000"))
-                Next T4
+                    PrintLine(1, "Geostatic stress in Z direction: " & Format(SigmaZg(kloop, J), "0.0000"))
+                    PrintLine(1, "Geostatic stress in X direction: " & Format(SigmaXg(kloop, J), "0.0000"))
+                    PrintLine(1, "Geostatic stress in Y direction: " & Format(SigmaYg(kloop, J), "0.0000"))
+                    PrintLine(1, "Modified stress in Z direction including geostatic stress: " & Format(SigmaZ(kloop, J), "0.0000"))
+                    PrintLine(1, "Modified stress in X direction including geostatic stress: " & Format(SigmaX(kloop, J), "0.0000"))
+                    PrintLine(1, "Modified stress in Y direction including geostatic stress: " & Format(SigmaY(kloop, J), "0.0000"))
+                Next kloop
                 PrintLine(1, "Final Modulus For layer " & J & ": " & Format(LESA.E(J), "0.0"))
             End If
         Next J
@@ -404,12 +404,12 @@ Public Module mdlMEDesign
         PrintLine(1, "Final Moduli")
         PrintLine(1, "---------------------------------------------------------------------------------------")
         For J = 1 To LESA.NEL
-            If FINISH(J) = -1 Then
+            If isNonlinear(J) = -1 Then
                 PrintLine(1, "Convergenced Modulus For layer " & J & ": " & Format(LESA.E(J), "0.0"))
             End If
         Next J
         FileClose(1)
-        frmMain.RTB.LoadFile(ws, RichTextBoxStreamType.PlainText)
+        frmMain.RTB.LoadFile(FileNamePath, RichTextBoxStreamType.PlainText)
         ' Loads the saved Data file onto the Rich Text Box
         '--------------------------------------------------------------------------'
 
@@ -426,13 +426,13 @@ Public Module mdlMEDesign
         Next J
         LESA.NZ = frmMain.dgvDModel.RowCount()
         S2 = 0
-        ' HETHA holds each layer's top depth and SHETHA its bottom depth. For example, thicknesses
+        ' layerTop holds each layer's top depth and layerBottom its bottom depth. For example, thicknesses
         ' 100 and 150 give layer 2 a top of 100 and a bottom of 250. The arrays stop at index 12.
-        Dim HETHA(12) As Double
-        Dim SHETHA(12) As Double
+        Dim layerTop(12) As Double
+        Dim layerBottom(12) As Double
         For J = 1 To LESA.NEL
-            HETHA(J) = S2
-            SHETHA(J) = LESA.TH(J) + S2
+            layerTop(J) = S2
+            layerBottom(J) = LESA.TH(J) + S2
             S2 = S2 + LESA.TH(J)
         Next J
 
@@ -441,27 +441,27 @@ Public Module mdlMEDesign
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
                 ' The 0.01 offset places the point just inside the layer: at its bottom for
                 ' tensile-strain criteria, and at its top for rutting and crushing.
-                LESA.Z(J + 1) = SHETHA(l) - 0.01
+                LESA.Z(J + 1) = layerBottom(l) - 0.01
             End If
             If frmMain.dgvDModel.Rows(J).Cells(2).Value = "Rutting" Then
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
-                LESA.Z(J + 1) = HETHA(l) + 0.01
+                LESA.Z(J + 1) = layerTop(l) + 0.01
             End If
             If frmMain.dgvDModel.Rows(J).Cells(2).Value = "CM Fatigue (Austroad)" Then
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
-                LESA.Z(J + 1) = SHETHA(l) - 0.01
+                LESA.Z(J + 1) = layerBottom(l) - 0.01
             End If
             If frmMain.dgvDModel.Rows(J).Cells(2).Value = "CM Fatigue (SAPEM)" Then
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
-                LESA.Z(J + 1) = SHETHA(l) - 0.01
+                LESA.Z(J + 1) = layerBottom(l) - 0.01
             End If
             If frmMain.dgvDModel.Rows(J).Cells(2).Value = "Crush Initiation" Then
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
-                LESA.Z(J + 1) = HETHA(l) + 0.01
+                LESA.Z(J + 1) = layerTop(l) + 0.01
             End If
             If frmMain.dgvDModel.Rows(J).Cells(2).Value = "Advanced Crushing" Then
                 l = frmMain.dgvDModel.Rows(J).Cells(1).Value
-                LESA.Z(J + 1) = HETHA(l) + 0.01
+                LESA.Z(J + 1) = layerTop(l) + 0.01
             End If
         Next J
         '--------------------------------------------------------------------------'
@@ -471,10 +471,9 @@ Public Module mdlMEDesign
         'Now Linear Analysis Starts Here.................
         LESA.linearAnalysis(LESA.RegCode, LESA.NEL, LESA.NLD, LESA.NXY, LESA.NZ, LESA.E, LESA.V, LESA.TH, LESA.PRES, LESA.RADIUS, LESA.XL, LESA.YL, LESA.XP, LESA.YP, LESA.Z, LESA.UNIT)
         ' The final analysis is reported as one iteration past the last nonlinear pass.
-        frmMain.TSSLabel.Text = "Nonlinear iteration:" & M + 1
+        frmMain.TSSLabel.Text = "Nonlinear iteration:" & iterationNumber + 1
         Application.DoEvents()
 
-        Dim KKK As Integer = 0
         frmMain.dgvResults.RowCount = LESA.NXY * LESA.NZ
         frmMain.dgvDesignResults.RowCount = LESA.NZ
         For J2 = 1 To LESA.NZ
@@ -491,12 +490,11 @@ Public Module mdlMEDesign
                 If MaxvertStrain < -LESA.Zstrain(J, J2) Then MaxvertStrain = -LESA.Zstrain(J, J2)
                 If MaxXstrain > -LESA.Prin3SStress(J, J2) Then MaxXstrain = -LESA.Prin3SStress(J, J2)
 
-                KKK = KKK + 1
             Next J
-            If MaxEpri > 0 Then MaxEpri = CDbl(0.000001)
-            If MaxXstrain > 0 Then MaxXstrain = CDbl(0.000001)
-            If MaxvertStress < 0 Then MaxvertStress = CDbl(0.000001)
-            If MaxvertStrain < 0 Then MaxvertStrain = CDbl(0.000001)
+            If MaxEpri > 0 Then MaxEpri = 0.000001
+            If MaxXstrain > 0 Then MaxXstrain = 0.000001
+            If MaxvertStress < 0 Then MaxvertStress = 0.000001
+            If MaxvertStrain < 0 Then MaxvertStrain = 0.000001
 
 
 
