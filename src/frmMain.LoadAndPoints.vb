@@ -20,11 +20,11 @@ Partial Public Class frmMain
             ' Column 1 of dgvDModel lists layer numbers as strings. For example, three layer rows
             ' give "1", "2", "3". The list is cleared first so that refills do not duplicate
             ' entries, and it stays empty when there are no layers.
-            Dim cxx As DataGridViewComboBoxColumn = CType(dgvDModel.Columns(1), DataGridViewComboBoxColumn)
-            cxx.Items.Clear()
+            Dim layerColumn As DataGridViewComboBoxColumn = CType(dgvDModel.Columns(1), DataGridViewComboBoxColumn)
+            layerColumn.Items.Clear()
             Dim i As Integer
             For i = 1 To dgvLayers.RowCount
-                cxx.Items.Add(CStr(i))
+                layerColumn.Items.Add(CStr(i))
             Next
             ' Runs after the layer list is built, so it sees the grids as set up above.
             UpdateStressPoints()

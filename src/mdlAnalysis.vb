@@ -170,8 +170,8 @@ Module mdlAnalysis
             isNonlinear(i + 1) = frmMain.dgvLayers.Rows(i).Cells(4).Value
             modelName = frmMain.dgvLayers.Rows(i).Cells(5).Value
 
-            ' A type name that matches none of these leaves modelType at 0. No model then changes that
-            ' layer's modulus, so it stays fixed and always passes the convergence test.
+            ' A type name that matches none of these leaves modelType at 0. No model then changes
+            ' that layer's modulus, so it stays fixed and always passes the convergence test.
             If modelName = "K-Teta" Then
 
                 modelType(i + 1) = 1
@@ -250,8 +250,8 @@ Module mdlAnalysis
 
                 ' Vertical geostatic stress at the evaluation depth is the weight of the part of
                 ' this layer above the point plus geoStress of all layers above. Example: TH 100
-                ' then 200, weights 0.022 and 0.020. A point at stressPointDepth 150 in layer 2 gives 0.020 ×
-                ' |150 − 100| + 2.2 = 3.2.
+                ' then 200, weights 0.022 and 0.020. A point at stressPointDepth 150 in layer 2
+                ' gives 0.020 × |150 − 100| + 2.2 = 3.2.
                 SigmaZ1(objLESA.NXY) = density(i) * System.Math.Abs(stressPointDepth(i) - ThickNess1(i - 1)) + geoStress(i - 1)
 
                 If frmMain.cmbAxleType.Text = "Single" And frmMain.cmbTireType.Text = "Single" Then
@@ -398,8 +398,8 @@ Module mdlAnalysis
 
                     bulkStress = stressX + stressY + stressZ
 
-                    ' deviatorStress is the largest-magnitude stress minus the mean of the other two, taken
-                    ' as a magnitude.
+                    ' deviatorStress is the largest-magnitude stress minus the mean of the other
+                    ' two, taken as a magnitude.
                     deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
 
                     objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (bulkStress / p0) ^ k2Param(pointLayer(i)) * (deviatorStress / p0) ^ k3Param(pointLayer(i))
@@ -410,8 +410,8 @@ Module mdlAnalysis
 
                     bulkStress = stressX + stressY + stressZ
 
-                    ' octShearStress is the octahedral shear stress, one third of the root of the summed
-                    ' squared differences. Example: 300, 100, 100 gives √80000 / 3 ≈ 94.3.
+                    ' octShearStress is the octahedral shear stress, one third of the root of the
+                    ' summed squared differences. Example: 300, 100, 100 gives √80000 / 3 ≈ 94.3.
                     octShearStress = Math.Sqrt((stressX - stressY) ^ 2 + (stressX - stressZ) ^ 2 + (stressY - stressZ) ^ 2) / 3
                     objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) * p0 * (bulkStress / p0) ^ k2Param(pointLayer(i)) * (octShearStress / p0) ^ k3Param(pointLayer(i))
 
@@ -433,9 +433,10 @@ Module mdlAnalysis
                     deviatorStress = Math.Abs(maxstress(stressX, stressY, stressZ) - 0.5 * (minstress(stressX, stressY, stressZ) + Intstress(stressX, stressY, stressZ)))
 
 
-                    ' k2 is the breakpoint in deviatorStress, k3 the slope below it and k4 the slope above
-                    ' it. Both branches equal k1 at the breakpoint. Example: k1 50000, k2 30, k3
-                    ' 1000, k4 200 gives 70000 at deviatorStress 10 and 48000 at deviatorStress 40.
+                    ' k2 is the breakpoint in deviatorStress, k3 the slope below it and k4 the slope
+                    ' above it. Both branches equal k1 at the breakpoint. Example: k1 50000, k2 30,
+                    ' k3 1000, k4 200 gives 70000 at deviatorStress 10 and 48000 at deviatorStress
+                    ' 40.
                     If deviatorStress <= k2Param(pointLayer(i)) Then
 
                         objLESA.E(pointLayer(i)) = k1Param(pointLayer(i)) + k3Param(pointLayer(i)) * (k2Param(pointLayer(i)) - deviatorStress)
@@ -526,8 +527,8 @@ Module mdlAnalysis
 
             Exit Do
 
-' The label sits just before Loop, so GoTo NextIteration starts another pass, while falling through to Exit
-' Do ends the iteration.
+' The label sits just before Loop, so GoTo NextIteration starts another pass, while falling through
+' to Exit Do ends the iteration.
 NextIteration:
         Loop
 

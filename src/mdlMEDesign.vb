@@ -165,9 +165,9 @@ Public Module mdlMEDesign
             If isNonlinear(J) = 1 Or isNonlinear(J) = -1 Then
                 LESA.NXY = LESA.NXY + 1
                 LESA.Z(LESA.NXY) = stressPointDepth(J)
-                ' Overburden at depth stressPointDepth is the weight of the full layers above plus density times the
-                ' distance into this layer. For example, with TH 100 and 200, density 0.02 and 0.018,
-                ' and stressPointDepth 150 in layer 2: 2 + 0.018·50 = 2.9.
+                ' Overburden at depth stressPointDepth is the weight of the full layers above plus
+                ' density times the distance into this layer. For example, with TH 100 and 200,
+                ' density 0.02 and 0.018, and stressPointDepth 150 in layer 2: 2 + 0.018·50 = 2.9.
                 SigmaZ1(LESA.NXY) = density(J) * Math.Abs(stressPointDepth(J) - ThickNess1(J - 1)) + geoStress(J - 1)
                 If frmMain.cmbAxleType.Text = "Single" And frmMain.cmbTireType.Text = "Single" Then
                     LESA.XP(LESA.NXY) = P1(1)
@@ -179,8 +179,8 @@ Public Module mdlMEDesign
                     LESA.XP(LESA.NXY) = P1(1) + S * LESA.Z(LESA.NXY)
                     LESA.YP(LESA.NXY) = P1(2) + S * LESA.Z(LESA.NXY)
                 End If
-                ' pointLayer maps an evaluation point to its layer. Each flagged layer gets one point at
-                ' its own depth, and NZ = NXY, so stress (J, J) is point J at depth J.
+                ' pointLayer maps an evaluation point to its layer. Each flagged layer gets one
+                ' point at its own depth, and NZ = NXY, so stress (J, J) is point J at depth J.
                 pointLayer(LESA.NXY) = J
             End If
         Next J
@@ -251,8 +251,8 @@ Public Module mdlMEDesign
                 End If
 
 
-                ' Stress modification by Numbernonlinear. 1 clips tension to zero. 2 leaves the stresses as
-                ' they are. 3 replaces tensile horizontals and then takes magnitudes.
+                ' Stress modification by Numbernonlinear. 1 clips tension to zero. 2 leaves the
+                ' stresses as they are. 3 replaces tensile horizontals and then takes magnitudes.
                 Select Case Numbernonlinear
                     Case 1
                         If stress1 < 0 Then stress1 = 0
@@ -311,9 +311,9 @@ Public Module mdlMEDesign
                     EE = CDbl(Math.Abs(maxstress(stress1, stress2, stress3) - 0.5 * (minstress(stress1, stress2, stress3) + Intstress(stress1, stress2, stress3))))
                     '****************************************
                     If EE <= k2Param(pointLayer(J)) Then LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) + k3Param(pointLayer(J)) * (k2Param(pointLayer(J)) - EE)
-                    ' Bilinear: k2Param is the breakpoint deviator, k3Param the slope below it and k4Param
-                    ' the slope above it. For example, k1Param 100, k2Param 6, k3Param 1000 and EE 4 give 100
-                    ' + 1000·2 = 2100.
+                    ' Bilinear: k2Param is the breakpoint deviator, k3Param the slope below it and
+                    ' k4Param the slope above it. For example, k1Param 100, k2Param 6, k3Param 1000
+                    ' and EE 4 give 100 + 1000·2 = 2100.
                     If EE > k2Param(pointLayer(J)) Then LESA.E(pointLayer(J)) = k1Param(pointLayer(J)) - k4Param(pointLayer(J)) * (EE - k2Param(pointLayer(J)))
                 End If
 
@@ -354,13 +354,13 @@ Public Module mdlMEDesign
                 ' Relaxation step: new = old + RF·(computed − old). For example, old 100, computed
                 ' 200 and RF 0.5 give 150. RF 1 takes the computed value outright.
                 LESA.E(pointLayer(J)) = eleModulus(iterationNumber, pointLayer(J)) + (LESA.E(pointLayer(J)) - eleModulus(iterationNumber, pointLayer(J))) * CDbl(frmMain.txtRF.Value)
-                ' Grid rows are 0-based, so layer pointLayer sits in row pointLayer − 1. The grid shows the
-                ' relaxed modulus after each pass.
+                ' Grid rows are 0-based, so layer pointLayer sits in row pointLayer − 1. The grid
+                ' shows the relaxed modulus after each pass.
                 frmMain.dgvLayers.Rows(pointLayer(J) - 1).Cells(1).Value = Format(CSng(LESA.E(pointLayer(J))), "0.0")
             Next J
-            ' iterationNumber starts at 1 and the exit test runs after each analysis, so up to udMNOI + 1
-            ' analyses are run. eleModulus, SigmaZg and the other history arrays hold indices up to 100 and
-            ' 200, so iterationNumber must stay within them.
+            ' iterationNumber starts at 1 and the exit test runs after each analysis, so up to
+            ' udMNOI + 1 analyses are run. eleModulus, SigmaZg and the other history arrays hold
+            ' indices up to 100 and 200, so iterationNumber must stay within them.
             If iterationNumber > CInt(frmMain.udMNOI.Text) Then
                 Exit Do
             Else
@@ -380,8 +380,8 @@ Public Module mdlMEDesign
         ' File number 1 is fixed, and the log is overwritten on each run.
         FileOpen(1, FileNamePath, OpenMode.Output)
         For J = 1 To LESA.NEL
-            ' Only layers whose checkbox is set are logged. eleModulus holds the modulus that each pass
-            ' started from.
+            ' Only layers whose checkbox is set are logged. eleModulus holds the modulus that each
+            ' pass started from.
             If isNonlinear(J) <> -1 Then
             Else
                 PrintLine(1, "---------------------------------------------------------------------------------------")
@@ -426,8 +426,9 @@ Public Module mdlMEDesign
         Next J
         LESA.NZ = frmMain.dgvDModel.RowCount()
         S2 = 0
-        ' layerTop holds each layer's top depth and layerBottom its bottom depth. For example, thicknesses
-        ' 100 and 150 give layer 2 a top of 100 and a bottom of 250. The arrays stop at index 12.
+        ' layerTop holds each layer's top depth and layerBottom its bottom depth. For example,
+        ' thicknesses 100 and 150 give layer 2 a top of 100 and a bottom of 250. The arrays stop at
+        ' index 12.
         Dim layerTop(12) As Double
         Dim layerBottom(12) As Double
         For J = 1 To LESA.NEL
