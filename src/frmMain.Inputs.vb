@@ -119,6 +119,11 @@ Partial Public Class frmMain
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         setLoadfg()
         setPSfg()
+        ' The layer choices in dgvDModel column 1 follow the four default layers, as after Load.
+        CType(dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Clear()
+        For i = 1 To dgvLayers.RowCount
+            CType(dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Add(CStr(i))
+        Next
     End Sub
 
     Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click

@@ -113,6 +113,11 @@ Module mdlButton
             ' values, one per line, so a file lines up only with a grid that has as many columns
             ' as the one that saved it.
             frmMain.dgvLayers.RowCount = CType(txt, Integer)
+            ' The layer choices in dgvDModel column 1 follow the layer count read, as after Load.
+            CType(frmMain.dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Clear()
+            For i = 1 To frmMain.dgvLayers.RowCount
+                CType(frmMain.dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Add(CStr(i))
+            Next
             For i = 0 To frmMain.dgvLayers.RowCount - 1
                 For j = 0 To frmMain.dgvLayers.ColumnCount - 1
                     Input(1, txt)

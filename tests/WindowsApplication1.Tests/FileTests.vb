@@ -90,6 +90,7 @@ Public Class FileTests
                             all.Add(grid.RowCount)
                             all.AddRange(grid.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value)))
                         Next
+                        all.AddRange(CType(form.dgvDModel.Columns(1), DataGridViewComboBoxColumn).Items.Cast(Of Object)())
                         Return all.Select(Function(v) If(IsNumeric(v) AndAlso Not TypeOf v Is Boolean, CDbl(v).ToString("G12"), CStr(v))).ToList()
                     End Function)
     End Function

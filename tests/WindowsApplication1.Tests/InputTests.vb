@@ -77,6 +77,9 @@ Public Class InputTests
                      form.btnRemoveLayer.PerformClick()
                  Next
                  Assert.Equal(1, form.dgvLayers.RowCount)
+                 ' New brings back the four default layers as choices.
+                 form.btnNew.PerformClick()
+                 Assert.Equal("1 2 3 4", String.Join(" ", layerList))
              End Sub)
     End Sub
 
